@@ -1,0 +1,431 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FormB11
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormB11))
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
+        Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog()
+        Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
+        Me.PictureBox12 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox112 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox11 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox111 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox10 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox110 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox9 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox109 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox8 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox108 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox0 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox7 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox6 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox5 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox4 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox3 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox2 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox102 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox103 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox104 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox105 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox106 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox107 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox101 = New System.Windows.Forms.PictureBox()
+        CType(Me.PictureBox12, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox112, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox11, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox111, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox10, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox110, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox9, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox109, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox108, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox0, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox102, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox103, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox104, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox105, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox106, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox107, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox101, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(105, 574)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(301, 12)
+        Me.Label1.TabIndex = 34
+        Me.Label1.Text = "協力：サンプル支援プロジェクト　コミュニケーションボード"
+        '
+        'PrintPreviewDialog1
+        '
+        Me.PrintPreviewDialog1.AutoScrollMargin = New System.Drawing.Size(0, 0)
+        Me.PrintPreviewDialog1.AutoScrollMinSize = New System.Drawing.Size(0, 0)
+        Me.PrintPreviewDialog1.ClientSize = New System.Drawing.Size(400, 300)
+        Me.PrintPreviewDialog1.Enabled = True
+        Me.PrintPreviewDialog1.Icon = CType(resources.GetObject("PrintPreviewDialog1.Icon"), System.Drawing.Icon)
+        Me.PrintPreviewDialog1.Name = "PrintPreviewDialog1"
+        Me.PrintPreviewDialog1.Visible = False
+        '
+        'PictureBox12
+        '
+        Me.PictureBox12.BackColor = System.Drawing.Color.White
+        Me.PictureBox12.Location = New System.Drawing.Point(296, 380)
+        Me.PictureBox12.Name = "PictureBox12"
+        Me.PictureBox12.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox12.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox12.TabIndex = 51
+        Me.PictureBox12.TabStop = False
+        '
+        'PictureBox112
+        '
+        Me.PictureBox112.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox112.Location = New System.Drawing.Point(288, 372)
+        Me.PictureBox112.Name = "PictureBox112"
+        Me.PictureBox112.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox112.TabIndex = 52
+        Me.PictureBox112.TabStop = False
+        '
+        'PictureBox11
+        '
+        Me.PictureBox11.BackColor = System.Drawing.Color.White
+        Me.PictureBox11.Location = New System.Drawing.Point(165, 381)
+        Me.PictureBox11.Name = "PictureBox11"
+        Me.PictureBox11.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox11.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox11.TabIndex = 49
+        Me.PictureBox11.TabStop = False
+        '
+        'PictureBox111
+        '
+        Me.PictureBox111.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox111.Location = New System.Drawing.Point(157, 372)
+        Me.PictureBox111.Name = "PictureBox111"
+        Me.PictureBox111.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox111.TabIndex = 50
+        Me.PictureBox111.TabStop = False
+        '
+        'PictureBox10
+        '
+        Me.PictureBox10.BackColor = System.Drawing.Color.White
+        Me.PictureBox10.Location = New System.Drawing.Point(33, 380)
+        Me.PictureBox10.Name = "PictureBox10"
+        Me.PictureBox10.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox10.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox10.TabIndex = 47
+        Me.PictureBox10.TabStop = False
+        '
+        'PictureBox110
+        '
+        Me.PictureBox110.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox110.Location = New System.Drawing.Point(25, 372)
+        Me.PictureBox110.Name = "PictureBox110"
+        Me.PictureBox110.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox110.TabIndex = 48
+        Me.PictureBox110.TabStop = False
+        '
+        'PictureBox9
+        '
+        Me.PictureBox9.BackColor = System.Drawing.Color.White
+        Me.PictureBox9.Location = New System.Drawing.Point(296, 260)
+        Me.PictureBox9.Name = "PictureBox9"
+        Me.PictureBox9.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox9.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox9.TabIndex = 45
+        Me.PictureBox9.TabStop = False
+        '
+        'PictureBox109
+        '
+        Me.PictureBox109.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox109.Location = New System.Drawing.Point(288, 252)
+        Me.PictureBox109.Name = "PictureBox109"
+        Me.PictureBox109.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox109.TabIndex = 46
+        Me.PictureBox109.TabStop = False
+        '
+        'PictureBox8
+        '
+        Me.PictureBox8.BackColor = System.Drawing.Color.White
+        Me.PictureBox8.Location = New System.Drawing.Point(165, 260)
+        Me.PictureBox8.Name = "PictureBox8"
+        Me.PictureBox8.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox8.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox8.TabIndex = 43
+        Me.PictureBox8.TabStop = False
+        '
+        'PictureBox108
+        '
+        Me.PictureBox108.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox108.Location = New System.Drawing.Point(157, 252)
+        Me.PictureBox108.Name = "PictureBox108"
+        Me.PictureBox108.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox108.TabIndex = 44
+        Me.PictureBox108.TabStop = False
+        '
+        'PictureBox0
+        '
+        Me.PictureBox0.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.PictureBox0.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.PictureBox0.Location = New System.Drawing.Point(16, 490)
+        Me.PictureBox0.Name = "PictureBox0"
+        Me.PictureBox0.Size = New System.Drawing.Size(394, 76)
+        Me.PictureBox0.TabIndex = 42
+        Me.PictureBox0.TabStop = False
+        '
+        'PictureBox7
+        '
+        Me.PictureBox7.BackColor = System.Drawing.Color.White
+        Me.PictureBox7.Location = New System.Drawing.Point(33, 260)
+        Me.PictureBox7.Name = "PictureBox7"
+        Me.PictureBox7.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox7.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox7.TabIndex = 33
+        Me.PictureBox7.TabStop = False
+        '
+        'PictureBox6
+        '
+        Me.PictureBox6.BackColor = System.Drawing.Color.White
+        Me.PictureBox6.Location = New System.Drawing.Point(296, 140)
+        Me.PictureBox6.Name = "PictureBox6"
+        Me.PictureBox6.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox6.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox6.TabIndex = 32
+        Me.PictureBox6.TabStop = False
+        '
+        'PictureBox5
+        '
+        Me.PictureBox5.BackColor = System.Drawing.Color.White
+        Me.PictureBox5.Location = New System.Drawing.Point(165, 140)
+        Me.PictureBox5.Name = "PictureBox5"
+        Me.PictureBox5.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox5.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox5.TabIndex = 31
+        Me.PictureBox5.TabStop = False
+        '
+        'PictureBox4
+        '
+        Me.PictureBox4.BackColor = System.Drawing.Color.White
+        Me.PictureBox4.Location = New System.Drawing.Point(33, 140)
+        Me.PictureBox4.Name = "PictureBox4"
+        Me.PictureBox4.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox4.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox4.TabIndex = 30
+        Me.PictureBox4.TabStop = False
+        '
+        'PictureBox3
+        '
+        Me.PictureBox3.BackColor = System.Drawing.Color.White
+        Me.PictureBox3.Location = New System.Drawing.Point(297, 20)
+        Me.PictureBox3.Name = "PictureBox3"
+        Me.PictureBox3.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox3.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox3.TabIndex = 29
+        Me.PictureBox3.TabStop = False
+        '
+        'PictureBox2
+        '
+        Me.PictureBox2.BackColor = System.Drawing.Color.White
+        Me.PictureBox2.Location = New System.Drawing.Point(165, 20)
+        Me.PictureBox2.Name = "PictureBox2"
+        Me.PictureBox2.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox2.TabIndex = 28
+        Me.PictureBox2.TabStop = False
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.BackColor = System.Drawing.Color.White
+        Me.PictureBox1.Location = New System.Drawing.Point(33, 20)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(94, 94)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox1.TabIndex = 27
+        Me.PictureBox1.TabStop = False
+        '
+        'PictureBox102
+        '
+        Me.PictureBox102.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox102.Location = New System.Drawing.Point(157, 12)
+        Me.PictureBox102.Name = "PictureBox102"
+        Me.PictureBox102.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox102.TabIndex = 36
+        Me.PictureBox102.TabStop = False
+        '
+        'PictureBox103
+        '
+        Me.PictureBox103.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox103.Location = New System.Drawing.Point(289, 12)
+        Me.PictureBox103.Name = "PictureBox103"
+        Me.PictureBox103.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox103.TabIndex = 37
+        Me.PictureBox103.TabStop = False
+        '
+        'PictureBox104
+        '
+        Me.PictureBox104.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox104.Location = New System.Drawing.Point(25, 132)
+        Me.PictureBox104.Name = "PictureBox104"
+        Me.PictureBox104.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox104.TabIndex = 38
+        Me.PictureBox104.TabStop = False
+        '
+        'PictureBox105
+        '
+        Me.PictureBox105.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox105.Location = New System.Drawing.Point(157, 132)
+        Me.PictureBox105.Name = "PictureBox105"
+        Me.PictureBox105.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox105.TabIndex = 39
+        Me.PictureBox105.TabStop = False
+        '
+        'PictureBox106
+        '
+        Me.PictureBox106.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox106.Location = New System.Drawing.Point(288, 132)
+        Me.PictureBox106.Name = "PictureBox106"
+        Me.PictureBox106.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox106.TabIndex = 40
+        Me.PictureBox106.TabStop = False
+        '
+        'PictureBox107
+        '
+        Me.PictureBox107.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox107.Location = New System.Drawing.Point(25, 252)
+        Me.PictureBox107.Name = "PictureBox107"
+        Me.PictureBox107.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox107.TabIndex = 41
+        Me.PictureBox107.TabStop = False
+        '
+        'PictureBox101
+        '
+        Me.PictureBox101.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.PictureBox101.Location = New System.Drawing.Point(25, 12)
+        Me.PictureBox101.Name = "PictureBox101"
+        Me.PictureBox101.Size = New System.Drawing.Size(110, 110)
+        Me.PictureBox101.TabIndex = 35
+        Me.PictureBox101.TabStop = False
+        '
+        'FormB11
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(424, 594)
+        Me.Controls.Add(Me.PictureBox12)
+        Me.Controls.Add(Me.PictureBox112)
+        Me.Controls.Add(Me.PictureBox11)
+        Me.Controls.Add(Me.PictureBox111)
+        Me.Controls.Add(Me.PictureBox10)
+        Me.Controls.Add(Me.PictureBox110)
+        Me.Controls.Add(Me.PictureBox9)
+        Me.Controls.Add(Me.PictureBox109)
+        Me.Controls.Add(Me.PictureBox8)
+        Me.Controls.Add(Me.PictureBox108)
+        Me.Controls.Add(Me.PictureBox0)
+        Me.Controls.Add(Me.PictureBox7)
+        Me.Controls.Add(Me.PictureBox6)
+        Me.Controls.Add(Me.PictureBox5)
+        Me.Controls.Add(Me.PictureBox4)
+        Me.Controls.Add(Me.PictureBox3)
+        Me.Controls.Add(Me.PictureBox2)
+        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.PictureBox102)
+        Me.Controls.Add(Me.PictureBox103)
+        Me.Controls.Add(Me.PictureBox104)
+        Me.Controls.Add(Me.PictureBox105)
+        Me.Controls.Add(Me.PictureBox106)
+        Me.Controls.Add(Me.PictureBox107)
+        Me.Controls.Add(Me.PictureBox101)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "FormB11"
+        Me.Text = "FormB05"
+        CType(Me.PictureBox12, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox112, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox11, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox111, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox10, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox110, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox9, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox109, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox108, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox0, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox102, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox103, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox104, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox105, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox106, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox107, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox101, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents PictureBox9 As PictureBox
+    Friend WithEvents PictureBox109 As PictureBox
+    Friend WithEvents PictureBox8 As PictureBox
+    Friend WithEvents PictureBox108 As PictureBox
+    Friend WithEvents PictureBox0 As PictureBox
+    Friend WithEvents PictureBox7 As PictureBox
+    Friend WithEvents PictureBox6 As PictureBox
+    Friend WithEvents PictureBox5 As PictureBox
+    Friend WithEvents PictureBox4 As PictureBox
+    Friend WithEvents PictureBox3 As PictureBox
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents PictureBox102 As PictureBox
+    Friend WithEvents PictureBox103 As PictureBox
+    Friend WithEvents PictureBox104 As PictureBox
+    Friend WithEvents PictureBox105 As PictureBox
+    Friend WithEvents PictureBox106 As PictureBox
+    Friend WithEvents PictureBox107 As PictureBox
+    Friend WithEvents PictureBox101 As PictureBox
+    Friend WithEvents PictureBox12 As PictureBox
+    Friend WithEvents PictureBox112 As PictureBox
+    Friend WithEvents PictureBox11 As PictureBox
+    Friend WithEvents PictureBox111 As PictureBox
+    Friend WithEvents PictureBox10 As PictureBox
+    Friend WithEvents PictureBox110 As PictureBox
+    Friend WithEvents PrintDocument1 As Printing.PrintDocument
+    Friend WithEvents PrintPreviewDialog1 As PrintPreviewDialog
+    Friend WithEvents ColorDialog1 As ColorDialog
+End Class
