@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+9477917a5f33a372270100750226e9f7c1ec5b16"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+94a2183031dae85c12479974b3a5149808f18d56"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
