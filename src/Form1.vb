@@ -70,7 +70,7 @@ Public Class Form1
         intDrag = 1
         ' The clipboard text is taken as the catalogue file name and appended to the download
         ' folder.
-        wvFaleName = "https://illust.example/img_dl/png_files/" & Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & Clipboard.GetText()
         strFilePic = strPath0 & "pic.png"
         Dim wc As WebClient = Nothing
         Dim fileUri As New Uri(wvFaleName)

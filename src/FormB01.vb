@@ -116,7 +116,7 @@ Public Class FormB01
         ' A drop from outside never reads the drag data. The picture name comes from the
         ' clipboard, which should hold only the file name inside the library's png folder. It is
         ' appended to the base address unchanged.
-        wvFaleName = "https://board-pictures.example/img_dl/png_files/" & My.Computer.Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText()
         ' strPath0 stays empty until Start runs. Load calls Start before the form can receive
         ' drags.
         strFilePic = strPath0 & "pic.png"

@@ -75,7 +75,7 @@ Public Class FormB02
     ''' </summary>
     Public Sub GetimgFileName()
         intDrag = 1
-        wvFaleName = "https://safetynet-mimenix.jp/img_dl/png_files/" & My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText
         strFilePic = strPath0 & "pic.png"
 
         Dim web As WebClient = Nothing

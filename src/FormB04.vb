@@ -94,7 +94,7 @@ Public Class FormB04
     Public Sub GetimgFileName()
         intDrag = 1
         Dim myWebClient As System.Net.WebClient = Nothing
-        wvFaleName = "https://board-images.example/img_dl/png_files/" & My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText
         ' The clipboard text is taken as the catalogue file name and added to the download
         ' address, so the catalogue must put that name on the clipboard before the drag reaches a
         ' cell. Start must have run first, or strFilePic has no folder.

@@ -116,7 +116,7 @@ Public Class FormB06
         intDrag = 1
         ' The clipboard text is taken as the picture's file name and appended to the site's folder
         ' address.
-        wvFaleName = "https://jallerix.jp/img_dl/png_files/" & My.Computer.Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText()
         strFilePic = strPath0 & "pic.png"
         Dim myUri As New Uri("" & wvFaleName & "")
         myWebClient = New System.Net.WebClient()

@@ -106,7 +106,7 @@ Public Class FormB07
     ''' </summary>
     Public Sub GetimgFileName()
         intDrag = 1
-        wvFaleName = "https://jallerix.jp/img_dl/png_files/" & My.Computer.Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText()
         strFilePic = strPath0 + "pic.png"
         Dim WC As WebClient = Nothing
         Dim uri As New Uri(wvFaleName)

@@ -107,7 +107,7 @@ Partial Public Class FormB08
         ' The clipboard must hold the picture's file name inside the library's png folder. Text
         ' that does not form a valid absolute URI makes the Uri constructor throw. This runs on
         ' every DragEnter, including moves between cells.
-        wvFaleName = "https://picture-library.example/img_dl/png_files/" + My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" + My.Computer.Clipboard.GetText
         strFilePic = strPath0 & "pic.png"
         Dim web_Client As System.Net.WebClient = Nothing
         Dim uri = New Uri(wvFaleName)

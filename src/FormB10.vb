@@ -128,7 +128,7 @@ Public Class FormB10
 
         ' The same clipboard text is stored as the cell's name on drop, so it has to stay
         ' unchanged between entering a cell and dropping.
-        wvFaleName = "https://jallerix.jp/img_dl/png_files/" & My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText
 
         ' Every download writes to the same pic.png; a drop reads whatever that file holds at that
         ' moment.

@@ -123,7 +123,7 @@ Public Class FormB11
     Sub GetimgFileName()
         intDrag = 1
 
-        wvFaleName = "https://pictograms.example/img_dl/png_files/" & My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText
         strFilePic = strPath0 & "pic.png"
         Dim Downloader As System.Net.WebClient = Nothing
         ' New Uri throws UriFormatException when the clipboard text does not form a valid address.

@@ -56,7 +56,7 @@ Public Class FormP02
 
         ' The clipboard text is appended unencoded, and New Uri throws if the result is not a
         ' valid URI.
-        wvFaleName = "https://cardimages.example/img_dl/png_files/" & My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText
         ' strPath0 is set only in Start, so before Start this is just "pic.png".
         strFilePic = strPath0 & "pic.png"
 

@@ -58,7 +58,7 @@ Public Class FormP03
     ''' </summary>
     Public Sub GetimgFileName()
         intDrag = 1
-        wvFaleName = "https://garnotec-mimenix.jp/img_dl/png_files/" & My.Computer.Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText()
 
         strFilePic = strPath0 & "pic.png"
         Dim wc As Net.WebClient = Nothing

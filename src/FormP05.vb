@@ -58,7 +58,7 @@ Public Class FormP05
     ''' </summary>
     Sub GetimgFileName()
         intDrag = 1
-        wvFaleName = "https://images.example/img_dl/png_files/" + My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" + My.Computer.Clipboard.GetText
         strFilePic = strPath0 + "pic.png"
         Dim wc As System.Net.WebClient = Nothing
         Dim uri As New System.Uri(wvFaleName)

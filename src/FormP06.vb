@@ -85,7 +85,7 @@ Public Class FormP06
 	Public Sub GetimgFileName()
 
 		intDrag = 1
-		wvFaleName = "https://jallerix.jp/img_dl/png_files/" & My.Computer.Clipboard.GetText
+		wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText
 
         ' strPath0 is set in Start. If Start has not run, the download path is just "pic.png" in
         ' the working directory.

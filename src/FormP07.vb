@@ -77,7 +77,7 @@ Public Class FormP07
     ''' </summary>
     Sub GetimgFileName()
         intDrag = 1
-        wvFaleName = "https://images.example/img_dl/png_files/" + My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" + My.Computer.Clipboard.GetText
         strFilePic = strPath0 & "pic.png"
         Dim wFileDLF As WebClient = Nothing
         ' New Uri throws UriFormatException if the combined text is not a valid address. No caller

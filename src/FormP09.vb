@@ -52,7 +52,7 @@ Public Class FormP09
     ''' </summary>
     Public Sub GetimgFileName()
         intDrag = 1
-        wvFaleName = "https://cards.example/img_dl/png_files/" + My.Computer.Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" + My.Computer.Clipboard.GetText()
         strFilePic = strPath0 & "pic.png"
         Dim client As System.Net.WebClient = Nothing
         ' ダウロード先のURI

@@ -51,7 +51,7 @@ Public Class FormP10
         ' Every DragEnter calls this, so intDrag is 1 again and pic.png is overwritten by a new
         ' download of the name on the clipboard.
         intDrag = 1
-        wvFaleName = "https://garnotec-mimenix.jp/img_dl/png_files/" & My.Computer.Clipboard.GetText
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText
         strFilePic = strPath0 & "pic.png"
         Dim wc As System.Net.WebClient = Nothing
         Dim u As System.Uri = New System.Uri(wvFaleName)

@@ -57,7 +57,7 @@ Public Class FormP11
     ''' </summary>
     Public Sub GetimgFileName()
         intDrag = 1
-        wvFaleName = "https://images.example/img_dl/png_files/" & My.Computer.Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" & My.Computer.Clipboard.GetText()
         strFilePic = strPath0 & "pic.png"
         Dim wc As Net.WebClient = Nothing
         Dim dlUri As System.Uri = New Uri(wvFaleName)

@@ -74,7 +74,7 @@ Public Class FormP12
         intDrag = 1
         ' The clipboard text must hold the picture's name; it is appended to the folder path as
         ' is.
-        wvFaleName = "https://images.example/img_dl/png_files/" + My.Computer.Clipboard.GetText()
+        wvFaleName = My.Settings.CatalogueFolder & "png_files/" + My.Computer.Clipboard.GetText()
         strFilePic = strPath0 + "pic.png"
 
         Dim wc As Net.WebClient = Nothing

@@ -54,6 +54,18 @@ Namespace My
                 Me("コミュニケーションボードカード") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://illust.example/img_dl/")>  _
+        Public Property CatalogueFolder() As String
+            Get
+                Return CType(Me("CatalogueFolder"),String)
+            End Get
+            Set
+                Me("CatalogueFolder") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

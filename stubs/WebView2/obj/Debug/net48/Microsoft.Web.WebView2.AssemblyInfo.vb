@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+94a2183031dae85c12479974b3a5149808f18d56"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+3be5547a2ec87cc98d1f8e96de487055dc6beb09"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
