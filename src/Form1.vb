@@ -134,9 +134,9 @@ Public Class Form1
     End Sub
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' All files are kept under C:\cardapp\. The .ccc files go in cc\, each card's pictures
+        ' All files are kept under C:\weldatec-mimenix\. The .ccc files go in cc\, each card's pictures
         ' and name list in ccpic\<card name>\, and download staging in ccpic\temporary\.
-        strPathMain = "C:\cardapp\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain & "ccpic\temporary\"
         If System.IO.Directory.Exists(strPathMain) = False Then
             System.IO.Directory.CreateDirectory(strPathMain)
@@ -914,7 +914,7 @@ L0:
         cdiag.Dispose()
         filename0 = cdiag.FileName.Replace(".ccc", "")
 
-        ' Cuts the folder off the chosen path. For C:\cardapp\cc\walk, LastIndexOf gives 13
+        ' Cuts the folder off the chosen path. For C:\weldatec-mimenix\cc\walk, LastIndexOf gives 22
         ' (0-based). Mid counts from 1, so adding 2 starts at the "w" and yields walk. With no
         ' backslash, −1 + 2 = 1 and Mid returns the whole string.
         Dim filename0Len As Integer = filename0.LastIndexOf("\") + 2
@@ -1883,7 +1883,7 @@ L0:
     ''' <summary>
     ''' The environment is created with its own user data folder and passed to
     ''' EnsureCoreWebView2Async before CoreWebView2 is used. Browser data goes to C:\cardapp2,
-    ''' apart from the card files under C:\cardapp.
+    ''' apart from the card files under C:\weldatec-mimenix.
     ''' </summary>
     Private Async Sub InitializeAsync()
         Dim userDataFolder As String = "C:\cardapp2"

@@ -32,7 +32,7 @@ Public Class Form3
     ''' This zips the whole data folder, which InitializeAsync creates at startup.
     ''' </summary>
     Private Sub BackupButton_MouseDown(sender As Object, e As MouseEventArgs) Handles BackupButton.MouseDown
-        Dim folderPath As String = "C:\minato-kai"
+        Dim folderPath As String = "C:\weldatec-mimenix"
         Dim folderRenamed As Boolean = True
 
         Using zip As New ZipFile()
@@ -76,7 +76,7 @@ Public Class Form3
 
         If result = DialogResult.OK Then
             Dim zipFilePath As String = dialog.FileName
-            Dim extractPath As String = "C:\minato-kai"
+            Dim extractPath As String = "C:\weldatec-mimenix"
 
             Try
                 ' ExtractToDirectory throws if a file it writes already exists, so the whole data
@@ -102,7 +102,7 @@ Public Class Form3
     ''' This is called from Load without waiting, so the form shows before the pages load.
     ''' </summary>
     Private Async Sub InitializeAsync()
-        Dim folderPath As String = "C:\minato-kai\"
+        Dim folderPath As String = "C:\weldatec-mimenix\"
 
         ' フォルダが存在しない場合は作成する
         If Not Directory.Exists(folderPath) Then

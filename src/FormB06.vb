@@ -128,7 +128,7 @@ Public Class FormB06
     Public Sub Start()
         Me.Left = 600
         Me.Top = 10
-        strPathMain = "C:\dalvirio\"
+        strPathMain = "C:\weldatec-mimenix\"
         ' Folder for pic.png and the ImageNN.png stage files. It must exist, because the download
         ' and Image.Save write into it without creating it.
         strPath0 = strPathMain & "cbpic\temporary\"
@@ -175,13 +175,13 @@ Public Class FormB06
         FormBc02.RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
 
         'RichTextBox1の内容を保存
-        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\dalvirio\cbpic\b06\TextTitle0.png")
-        ' The folder c:\dalvirio\cbpic\b05 must exist, or SaveFile and File.Copy throw.
-        FormBc02.RichTextBox1.SaveFile("c:\dalvirio\cbpic\b06\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\b06\TextTitle0.png")
+        ' The folder c:\weldatec-mimenix\cbpic\b06 must exist, or SaveFile and File.Copy throw.
+        FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b06\TextTitle0.rtf", RichTextBoxStreamType.RichText)
         ' PrintPage draws TextTitle.png as the title. Copying with overwrite means each start
         ' replaces the title files of the previous board.
-        System.IO.File.Copy("c:\dalvirio\cbpic\b06\TextTitle0.rtf", "c:\dalvirio\cbpic\b06\TextTitle.rtf", True) '第3引数にTrueを指定し、上書きする
-        System.IO.File.Copy("c:\dalvirio\cbpic\b06\TextTitle0.png", "c:\dalvirio\cbpic\b06\TextTitle.png", True) '第3引数にTrueを指定し、上書きする
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\b06\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\b06\TextTitle.rtf", True) '第3引数にTrueを指定し、上書きする
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\b06\TextTitle0.png", "c:\weldatec-mimenix\cbpic\b06\TextTitle.png", True) '第3引数にTrueを指定し、上書きする
 
     End Sub
     ''' <summary>
@@ -343,7 +343,7 @@ Public Class FormB06
         Dim Imgtitle As Drawing.Image
         ' FromFile holds TextTitle.png open until the Dispose after the last cell. The file must
         ' exist, or this throws.
-        Imgtitle = Drawing.Image.FromFile("c:\dalvirio\cbpic\b06\TextTitle.png")
+        Imgtitle = Drawing.Image.FromFile("c:\weldatec-mimenix\cbpic\b06\TextTitle.png")
 
         ' Title band at x 47, y 30, 724 by 140. It ends at y 170, above the first row at 180.
         e.Graphics.DrawImage(Imgtitle, strSPACE3 - 10, strMoveY + 30, 724, 140)

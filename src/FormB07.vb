@@ -119,12 +119,12 @@ Public Class FormB07
     End Sub
     ''' <summary>
     ''' Sets the paths, enables dropping on slots 1 to 11 and writes the blank title files. The
-    ''' c:\dalvirio\cbpic\b07 folder and the temporary folder must exist, or the saves throw.
+    ''' c:\weldatec-mimenix\cbpic\b07 folder and the temporary folder must exist, or the saves throw.
     ''' </summary>
     Public Sub Start()
         Me.Left = 600
         Me.Top = 10
-        strPathMain = "C:\dalvirio\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain & "cbpic\temporary\"
         PictureBox1.AllowDrop = True
         PictureBox2.AllowDrop = True
@@ -170,10 +170,10 @@ Public Class FormB07
         FormBc02.RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
         ' Writes the empty title as TextTitle0 and copies it over TextTitle, the file PrintPage
         ' draws. Passing True lets File.Copy replace an existing title.
-        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\dalvirio\cbpic\b07\TextTitle0.png")
-        FormBc02.RichTextBox1.SaveFile("c:\dalvirio\cbpic\b07\TextTitle0.rtf", RichTextBoxStreamType.RichText)
-        File.Copy("c:\dalvirio\cbpic\b07\TextTitle0.rtf", "c:\dalvirio\cbpic\b07\TextTitle.rtf", True)
-        File.Copy("c:\dalvirio\cbpic\b07\TextTitle0.png", "c:\dalvirio\cbpic\b07\TextTitle.png", True)
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\b07\TextTitle0.png")
+        FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b07\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+        File.Copy("c:\weldatec-mimenix\cbpic\b07\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\b07\TextTitle.rtf", True)
+        File.Copy("c:\weldatec-mimenix\cbpic\b07\TextTitle0.png", "c:\weldatec-mimenix\cbpic\b07\TextTitle.png", True)
 
     End Sub
     ''' <summary>
@@ -322,7 +322,7 @@ Public Class FormB07
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=0, Y:=0, Width:=1500, Height:=2150)
 
         ' Image.FromFile keeps TextTitle.png open until FC1.Dispose after the last slot is drawn.
-        Dim FC1 = Image.FromFile("c:\dalvirio\cbpic\b07\TextTitle.png")
+        Dim FC1 = Image.FromFile("c:\weldatec-mimenix\cbpic\b07\TextTitle.png")
         ' The title box is 724 by 140 from x 47, y 30, which ends above the first frame row at y
         ' 180.
         e.Graphics.DrawImage(FC1, Column1 - 10, Row1 + 30, 724, 140)

@@ -127,7 +127,7 @@ Partial Public Class FormB08
         Me.Left = 600
         Me.Top = 10
 
-        strPathMain = "C:\weldatec-yokohama\"
+        strPathMain = "C:\weldatec-mimenix\"
         ' Temporary folder for pic.png and the per-cell ImageNN.png copies. The folder must exist,
         ' or the download and the saves fail.
         strPath0 = strPathMain & "cbpic\temporary\" '一時処理用フォルダpath
@@ -181,11 +181,11 @@ Partial Public Class FormB08
         ' An empty title is written as TextTitle0 and copied over TextTitle. PrintPage then always
         ' finds TextTitle.png, and a board started fresh prints a blank title, not one left from
         ' an earlier session.
-        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-yokohama\cbpic\b08\TextTitle0.png")
-        FormBc02.RichTextBox1.SaveFile("c:\weldatec-yokohama\cbpic\b08\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\b08\TextTitle0.png")
+        FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b08\TextTitle0.rtf", RichTextBoxStreamType.RichText)
         ' Both copies overwrite, so Start can be run again without failing on existing files.
-        System.IO.File.Copy("c:\weldatec-yokohama\cbpic\b08\TextTitle0.rtf", "c:\weldatec-yokohama\cbpic\b08\TextTitle.rtf", True)
-        System.IO.File.Copy("c:\weldatec-yokohama\cbpic\b08\TextTitle0.png", "c:\weldatec-yokohama\cbpic\b08\TextTitle.png", True)
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\b08\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\b08\TextTitle.rtf", True)
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\b08\TextTitle0.png", "c:\weldatec-mimenix\cbpic\b08\TextTitle.png", True)
 
     End Sub
 
@@ -338,7 +338,7 @@ Partial Public Class FormB08
 
         'タイトル
 
-        Dim imageTitle As System.Drawing.Image = System.Drawing.Image.FromFile("c:\weldatec-yokohama\cbpic\b08\TextTitle.png")
+        Dim imageTitle As System.Drawing.Image = System.Drawing.Image.FromFile("c:\weldatec-mimenix\cbpic\b08\TextTitle.png")
         e.Graphics.DrawImage(imageTitle, x1 - 10, y1 + 30, 724, 140)
 
         intRGB(1) = strRGB(1).IndexOf(",")

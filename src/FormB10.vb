@@ -150,7 +150,7 @@ Public Class FormB10
         Me.Left = 600
         Me.Top = 10
 
-        strPathMain = "C:\dalvirio\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain & "cbpic\temporary\"
 
         ' The designer sets AllowDrop only on the form; without these lines the cells raise no
@@ -200,12 +200,12 @@ Public Class FormB10
         ' Saves the current title from RichTextBox1, which Load has just emptied, then copies it
         ' over TextTitle.png and TextTitle.rtf with overwrite on. PrintPage therefore always finds
         ' TextTitle.png, and every load starts with this title.
-        FormBc01.SaveControlImage(FormBc01.RichTextBox1, "c:\dalvirio\cbpic\b10\TextTitle0.png")
+        FormBc01.SaveControlImage(FormBc01.RichTextBox1, "c:\weldatec-mimenix\cbpic\b10\TextTitle0.png")
 
-        FormBc01.RichTextBox1.SaveFile("c:\dalvirio\cbpic\b10\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+        FormBc01.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b10\TextTitle0.rtf", RichTextBoxStreamType.RichText)
 
-        File.Copy("c:\dalvirio\cbpic\b10\TextTitle0.rtf", "c:\dalvirio\cbpic\b10\TextTitle.rtf", True)
-        File.Copy("c:\dalvirio\cbpic\b10\TextTitle0.png", "c:\dalvirio\cbpic\b10\TextTitle.png", True)
+        File.Copy("c:\weldatec-mimenix\cbpic\b10\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\b10\TextTitle.rtf", True)
+        File.Copy("c:\weldatec-mimenix\cbpic\b10\TextTitle0.png", "c:\weldatec-mimenix\cbpic\b10\TextTitle.png", True)
 
 
     End Sub
@@ -1517,7 +1517,7 @@ Public Class FormB10
         e.Graphics.FillRectangle(fillcolor1, 0, 0, 1500, 2150)
 
         ' FromFile keeps TextTitle.png locked until the Dispose after the grid.
-        Dim imgTextTitle As Image = Image.FromFile("c:\dalvirio\cbpic\b10\TextTitle.png")
+        Dim imgTextTitle As Image = Image.FromFile("c:\weldatec-mimenix\cbpic\b10\TextTitle.png")
         ' Spans x 33 to 757, nearly the grid's 33 to 761, and y 800 to 1050, below the last row.
         e.Graphics.DrawImage(imgTextTitle, newX1 - 10, newY1 + 750, 724, 250)
 

@@ -142,7 +142,7 @@ Public Class FormB11
     Sub Start()
         Me.Left = 600
         Me.Top = 10
-        strPathMain = "C:\weldatec-yokohama\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain & "cbpic\temporary\"
         ' The designer leaves AllowDrop off. Without these lines the cells never receive DragEnter
         ' or DragDrop.
@@ -195,10 +195,10 @@ Public Class FormB11
         ' The TextTitle0 files hold the blank title. Copying them over TextTitle.png and
         ' TextTitle.rtf, overwriting both, resets the title PrintPage draws. PrintPage opens
         ' TextTitle.png, so that file must exist before the first print.
-        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-yokohama\cbpic\b11\TextTitle0.png")
-        FormBc02.RichTextBox1.SaveFile("c:\weldatec-yokohama\cbpic\b11\TextTitle0.rtf", RichTextBoxStreamType.RichText)
-        File.Copy("c:\weldatec-yokohama\cbpic\b11\TextTitle0.rtf", "c:\weldatec-yokohama\cbpic\b11\TextTitle.rtf", True)
-        File.Copy("c:\weldatec-yokohama\cbpic\b11\TextTitle0.png", "c:\weldatec-yokohama\cbpic\b11\TextTitle.png", True)
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\b11\TextTitle0.png")
+        FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b11\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+        File.Copy("c:\weldatec-mimenix\cbpic\b11\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\b11\TextTitle.rtf", True)
+        File.Copy("c:\weldatec-mimenix\cbpic\b11\TextTitle0.png", "c:\weldatec-mimenix\cbpic\b11\TextTitle.png", True)
 
     End Sub
     ''' <summary>
@@ -361,7 +361,7 @@ Public Class FormB11
         Dim imgText0 As Image
         ' FromFile locks TextTitle.png until imgText0.Dispose below. Start copies over that file,
         ' so the lock must be released before Start runs again.
-        imgText0 = Image.FromFile("c:\weldatec-yokohama\cbpic\b11\TextTitle.png")
+        imgText0 = Image.FromFile("c:\weldatec-mimenix\cbpic\b11\TextTitle.png")
         ' The title sits at y 15 + 930 = 945, just below the last row of frames, which ends at 730
         ' + 206 = 936. It is 720 wide from x 47, spanning all three columns.
         e.Graphics.DrawImage(imgText0, fltSerihu - 10, fltextHA + 930, 720, 140)

@@ -62,15 +62,15 @@ Public Class FormBc01
             ' A paper type outside these five leaves the box empty.
             Select Case Form3.PaperType.Text
                 Case "B01"
-                    RichTextBox1.LoadFile("c:\dalvirio\cbpic\b01\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                    RichTextBox1.LoadFile("c:\weldatec-mimenix\cbpic\b01\TextTitle.rtf", RichTextBoxStreamType.RichText)
                 Case "B02"
-                    RichTextBox1.LoadFile("c:\dalvirio\cbpic\b02\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                    RichTextBox1.LoadFile("c:\weldatec-mimenix\cbpic\b02\TextTitle.rtf", RichTextBoxStreamType.RichText)
                 Case "B03"
-                    RichTextBox1.LoadFile("c:\dalvirio\cbpic\b03\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                    RichTextBox1.LoadFile("c:\weldatec-mimenix\cbpic\b03\TextTitle.rtf", RichTextBoxStreamType.RichText)
                 Case "B04"
-                    RichTextBox1.LoadFile("c:\dalvirio\cbpic\b04\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                    RichTextBox1.LoadFile("c:\weldatec-mimenix\cbpic\b04\TextTitle.rtf", RichTextBoxStreamType.RichText)
                 Case "B10"
-                    RichTextBox1.LoadFile("c:\dalvirio\cbpic\b10\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                    RichTextBox1.LoadFile("c:\weldatec-mimenix\cbpic\b10\TextTitle.rtf", RichTextBoxStreamType.RichText)
             End Select
 
         End If
@@ -160,29 +160,29 @@ Public Class FormBc01
         Select Case Form3.PaperType.Text
             Case "B01"
                 RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
-                RichTextBox1.SaveFile("c:\dalvirio\cbpic\b01\TextTitle.rtf", RichTextBoxStreamType.RichText)
-                SaveControlImage(RichTextBox1, "c:\dalvirio\cbpic\b01\TextTitle.png")
-                FormB01.PictureBox0.BackgroundImage = FormB01.CreateImage("c:\dalvirio\cbpic\b01\TextTitle.png")
+                RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b01\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                SaveControlImage(RichTextBox1, "c:\weldatec-mimenix\cbpic\b01\TextTitle.png")
+                FormB01.PictureBox0.BackgroundImage = FormB01.CreateImage("c:\weldatec-mimenix\cbpic\b01\TextTitle.png")
             Case "B02"
                 RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
-                RichTextBox1.SaveFile("c:\dalvirio\cbpic\b02\TextTitle.rtf", RichTextBoxStreamType.RichText)
-                SaveControlImage(RichTextBox1, "c:\dalvirio\cbpic\b02\TextTitle.png")
-                FormB02.PictureBox0.BackgroundImage = FormB02.CreateImage("c:\dalvirio\cbpic\b02\TextTitle.png")
+                RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b02\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                SaveControlImage(RichTextBox1, "c:\weldatec-mimenix\cbpic\b02\TextTitle.png")
+                FormB02.PictureBox0.BackgroundImage = FormB02.CreateImage("c:\weldatec-mimenix\cbpic\b02\TextTitle.png")
             Case "B03"
                 RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
-                RichTextBox1.SaveFile("c:\dalvirio\cbpic\b03\TextTitle.rtf", RichTextBoxStreamType.RichText)
-                SaveControlImage(RichTextBox1, "c:\dalvirio\cbpic\b03\TextTitle.png")
-                FormB03.PictureBox0.BackgroundImage = FormB03.CreateImage("c:\dalvirio\cbpic\b03\TextTitle.png")
+                RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b03\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                SaveControlImage(RichTextBox1, "c:\weldatec-mimenix\cbpic\b03\TextTitle.png")
+                FormB03.PictureBox0.BackgroundImage = FormB03.CreateImage("c:\weldatec-mimenix\cbpic\b03\TextTitle.png")
             Case "B04"
                 RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
-                RichTextBox1.SaveFile("c:\dalvirio\cbpic\b04\TextTitle.rtf", RichTextBoxStreamType.RichText)
-                SaveControlImage(RichTextBox1, "c:\dalvirio\cbpic\b04\TextTitle.png")
-                FormB04.PictureBox0.BackgroundImage = FormB04.CreateImage("c:\dalvirio\cbpic\b04\TextTitle.png")
+                RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b04\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                SaveControlImage(RichTextBox1, "c:\weldatec-mimenix\cbpic\b04\TextTitle.png")
+                FormB04.PictureBox0.BackgroundImage = FormB04.CreateImage("c:\weldatec-mimenix\cbpic\b04\TextTitle.png")
             Case "B10"
                 RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
-                RichTextBox1.SaveFile("c:\dalvirio\cbpic\b10\TextTitle.rtf", RichTextBoxStreamType.RichText)
-                SaveControlImage(RichTextBox1, "c:\dalvirio\cbpic\b10\TextTitle.png")
-                FormB10.PictureBox0.BackgroundImage = FormB10.CreateImage("c:\dalvirio\cbpic\b10\TextTitle.png")
+                RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b10\TextTitle.rtf", RichTextBoxStreamType.RichText)
+                SaveControlImage(RichTextBox1, "c:\weldatec-mimenix\cbpic\b10\TextTitle.png")
+                FormB10.PictureBox0.BackgroundImage = FormB10.CreateImage("c:\weldatec-mimenix\cbpic\b10\TextTitle.png")
         End Select
 
         Me.Close()

@@ -74,7 +74,7 @@ Public Class FormP05
     Sub Start()
         Me.Left = 600
         Me.Top = 10
-        strPathMain = "C:\weldatec-yokohama\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain & "cbpic\temporary\"
         PictureBox1.AllowDrop = True
         PictureBox2.AllowDrop = True
@@ -101,10 +101,10 @@ Public Class FormP05
         ' Renders the title box to TextTitle0.png and saves its text, then copies both to the
         ' TextTitle names that PrintPage reads. Overwrite is True so a later Start replaces the
         ' previous title.
-        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-yokohama\cbpic\p05\TextTitle0.png")
-        FormBc02.RichTextBox1.SaveFile("c:\weldatec-yokohama\cbpic\p05\TextTitle0.rtf", System.Windows.Forms.RichTextBoxStreamType.RichText)
-        System.IO.File.Copy("c:\weldatec-yokohama\cbpic\p05\TextTitle0.rtf", "c:\weldatec-yokohama\cbpic\p05\TextTitle.rtf", True)
-        System.IO.File.Copy("c:\weldatec-yokohama\cbpic\p05\TextTitle0.png", "c:\weldatec-yokohama\cbpic\p05\TextTitle.png", True)
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\p05\TextTitle0.png")
+        FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\p05\TextTitle0.rtf", System.Windows.Forms.RichTextBoxStreamType.RichText)
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\p05\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\p05\TextTitle.rtf", True)
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\p05\TextTitle0.png", "c:\weldatec-mimenix\cbpic\p05\TextTitle.png", True)
     End Sub
     ''' <summary>
     ''' Slot 0 is scratch. After an internal move the source box is empty but its slot still holds a
@@ -178,7 +178,7 @@ Public Class FormP05
 
         ' Image.FromFile keeps the file open until the image is disposed at the end of this
         ' handler; that release lets Start overwrite TextTitle.png next time.
-        Dim myImage As Image = Image.FromFile("c:\weldatec-yokohama\cbpic\p05\TextTitle.png")
+        Dim myImage As Image = Image.FromFile("c:\weldatec-mimenix\cbpic\p05\TextTitle.png")
         e.Graphics.DrawImage(myImage, ori + 30, mati + 15, 500, 57)
 
         '/////////////////////////////////////////一つめ////////////////////////////////////////////////

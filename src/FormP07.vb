@@ -97,7 +97,7 @@ Public Class FormP07
         Me.Left = 600
         Me.Top = 10
 
-        strPathMain = "C:\weldatec-yokohama\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain & "cbpic\temporary\"
         PictureBox1.AllowDrop = True
         PictureBox2.AllowDrop = True
@@ -131,10 +131,10 @@ Public Class FormP07
 
         ' The title is saved as TextTitle0 and then copied over TextTitle with overwrite on, so an
         ' existing title file is replaced.
-        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-yokohama\cbpic\p07\TextTitle0.png")
-        FormBc02.RichTextBox1.SaveFile("c:\weldatec-yokohama\cbpic\p07\TextTitle0.rtf", RichTextBoxStreamType.RichText)
-        File.Copy("c:\weldatec-yokohama\cbpic\p07\TextTitle0.rtf", "c:\weldatec-yokohama\cbpic\p07\TextTitle.rtf", True)
-        File.Copy("c:\weldatec-yokohama\cbpic\p07\TextTitle0.png", "c:\weldatec-yokohama\cbpic\p07\TextTitle.png", True)
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\p07\TextTitle0.png")
+        FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\p07\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+        File.Copy("c:\weldatec-mimenix\cbpic\p07\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\p07\TextTitle.rtf", True)
+        File.Copy("c:\weldatec-mimenix\cbpic\p07\TextTitle0.png", "c:\weldatec-mimenix\cbpic\p07\TextTitle.png", True)
 
     End Sub
 
@@ -230,7 +230,7 @@ Public Class FormP07
         e.Graphics.FillRectangle(myBrush, 0, 0, 600, 400)
 
         ' TextTitle.png stays open until imageTitle.Dispose near the end of this handler.
-        Dim imageTitle As System.Drawing.Image = System.Drawing.Bitmap.FromFile("c:\weldatec-yokohama\cbpic\p07\TextTitle.png")
+        Dim imageTitle As System.Drawing.Image = System.Drawing.Bitmap.FromFile("c:\weldatec-mimenix\cbpic\p07\TextTitle.png")
         e.Graphics.DrawImage(imageTitle, Xx + 30, Yy + 13, 500, 57)
 
         ' strRGB(n) must hold exactly three decimal numbers separated by single commas. A Nothing

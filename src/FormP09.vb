@@ -67,7 +67,7 @@ Public Class FormP09
         ' (1) フォームの初期設定
         Me.Left = 600
         Me.Top = 10
-        strPathMain = "C:\cardapp\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain + "cbpic\temporary\"
         Me.BackColor = Color.FromArgb(255, 255, 255)
 
@@ -87,12 +87,12 @@ Public Class FormP09
 
         ' The image and rich text go to TextTitle0 first and are then copied over TextTitle, which
         ' is the file PrintPage reads.
-        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\cardapp\cbpic\p09\TextTitle0.png")
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\p09\TextTitle0.png")
 
-        FormBc02.RichTextBox1.SaveFile("c:\cardapp\cbpic\p09\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+        FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\p09\TextTitle0.rtf", RichTextBoxStreamType.RichText)
 
-        System.IO.File.Copy("c:\cardapp\cbpic\p09\TextTitle0.rtf", "c:\cardapp\cbpic\p09\TextTitle.rtf", True)
-        System.IO.File.Copy("c:\cardapp\cbpic\p09\TextTitle0.png", "c:\cardapp\cbpic\p09\TextTitle.png", True)
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\p09\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\p09\TextTitle.rtf", True)
+        System.IO.File.Copy("c:\weldatec-mimenix\cbpic\p09\TextTitle0.png", "c:\weldatec-mimenix\cbpic\p09\TextTitle.png", True)
 
     End Sub
 
@@ -140,7 +140,7 @@ Public Class FormP09
         e.Graphics.FillRectangle(SB, 0, 0, 600, 400)
 
         ' バナー?描画
-        Dim img0 As Image = Image.FromFile("c:\cardapp\cbpic\p09\TextTitle.png")
+        Dim img0 As Image = Image.FromFile("c:\weldatec-mimenix\cbpic\p09\TextTitle.png")
         e.Graphics.DrawImage(img0, f_left + 30, hdr + 15, 500, 64)
         rawImage = PictureBox1.BackgroundImage
         If Not (rawImage Is Nothing) Then

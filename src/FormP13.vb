@@ -106,7 +106,7 @@ Public Class FormP13
         Me.Left = 600 '画面で停止 
         Me.Top = 10
         '-------------------------------------------------
-        strPathMain = "C:\dalvirio\"
+        strPathMain = "C:\weldatec-mimenix\"
         strPath0 = strPathMain & "cbpic\temporary\"
 
 
@@ -142,13 +142,13 @@ Public Class FormP13
 		FormBc02.RichTextBox1.Height = 92
 		FormBc02.RichTextBox1.SelectionAlignment = HorizontalAlignment.Center
 		FormBc02.RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
-		FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\dalvirio\cbpic\p13\TextTitle0.png")
+		FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\p13\TextTitle0.png")
 
-		FormBc02.RichTextBox1.SaveFile("c:\dalvirio\cbpic\p13\TextTitle0.rtf", RichTextBoxStreamType.RichText)
+		FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\p13\TextTitle0.rtf", RichTextBoxStreamType.RichText)
 		' The working files TextTitle.rtf and TextTitle.png are overwritten from the copies just
 		' saved. PrintPage reads TextTitle.png, so Start must have run before printing.
-		IO.File.Copy("c:\dalvirio\cbpic\p13\TextTitle0.rtf", "c:\dalvirio\cbpic\p13\TextTitle.rtf", True)
-		IO.File.Copy("c:\dalvirio\cbpic\p13\TextTitle0.png", "c:\dalvirio\cbpic\p13\TextTitle.png", True)
+		IO.File.Copy("c:\weldatec-mimenix\cbpic\p13\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\p13\TextTitle.rtf", True)
+		IO.File.Copy("c:\weldatec-mimenix\cbpic\p13\TextTitle0.png", "c:\weldatec-mimenix\cbpic\p13\TextTitle.png", True)
 
 	End Sub
 
@@ -255,7 +255,7 @@ Public Class FormP13
 		Dim imgTitle As Image
 		' FromFile locks TextTitle.png until the Dispose further down. Start overwrites this file,
 		' so the image must be released after drawing.
-		imgTitle = Image.FromFile("c:\dalvirio\cbpic\p13\TextTitle.png")
+		imgTitle = Image.FromFile("c:\weldatec-mimenix\cbpic\p13\TextTitle.png")
 		' The title is drawn first. The top-row fills, starting at y 35, paint over the lower part
 		' of the title band (y 13 to 70).
 		e.Graphics.DrawImage(imgTitle, adjusted + 30, adjustY + 13, 500, 57)

@@ -20,7 +20,7 @@ Public Class FormPc01
         If Form2.strKubun = "new" Then
             RichTextBox1.SelectionAlignment = HorizontalAlignment.Center
         Else
-            RichTextBox1.LoadFile("c:\weldatec-yokohama\cbpic\p01\TextTitle1.rtf", RichTextBoxStreamType.RichText)
+            RichTextBox1.LoadFile("c:\weldatec-mimenix\cbpic\p01\TextTitle1.rtf", RichTextBoxStreamType.RichText)
         End If
 
         RichTextBox2.BackColor = Color.White
@@ -28,7 +28,7 @@ Public Class FormPc01
         If Form2.strKubun = "new" Then
             RichTextBox2.SelectionAlignment = HorizontalAlignment.Left
         Else
-            RichTextBox2.LoadFile("c:\weldatec-yokohama\cbpic\p01\TextTitle2.rtf", RichTextBoxStreamType.RichText)
+            RichTextBox2.LoadFile("c:\weldatec-mimenix\cbpic\p01\TextTitle2.rtf", RichTextBoxStreamType.RichText)
         End If
     End Sub
 
@@ -46,19 +46,19 @@ Public Class FormPc01
 
         ' The RTF files are always written, even when a box is empty, so they are ready for the
         ' next reload.
-        RichTextBox1.SaveFile("c:\weldatec-yokohama\cbpic\p01\TextTitle1.rtf", RichTextBoxStreamType.RichText)
-        RichTextBox2.SaveFile("c:\weldatec-yokohama\cbpic\p01\TextTitle2.rtf", RichTextBoxStreamType.RichText)
+        RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\p01\TextTitle1.rtf", RichTextBoxStreamType.RichText)
+        RichTextBox2.SaveFile("c:\weldatec-mimenix\cbpic\p01\TextTitle2.rtf", RichTextBoxStreamType.RichText)
 
         ' In VB a string equals Nothing when it is empty, so an empty box writes no PNG and keeps
         ' its old preview.
         If RichTextBox1.Text <> Nothing Then
-            SaveControlImage1(RichTextBox1, "c:\weldatec-yokohama\cbpic\p01\TextTitle1.png")
-            FormP01.PictureBox2.BackgroundImage = FormP01.CreateImage("c:\weldatec-yokohama\cbpic\p01\TextTitle1.png")
+            SaveControlImage1(RichTextBox1, "c:\weldatec-mimenix\cbpic\p01\TextTitle1.png")
+            FormP01.PictureBox2.BackgroundImage = FormP01.CreateImage("c:\weldatec-mimenix\cbpic\p01\TextTitle1.png")
         End If
 
         If RichTextBox2.Text <> Nothing Then
-            SaveControlImage2(RichTextBox2, "c:\weldatec-yokohama\cbpic\p01\TextTitle2.png")
-            FormP01.PictureBox3.BackgroundImage = FormP01.CreateImage("c:\weldatec-yokohama\cbpic\p01\TextTitle2.png")
+            SaveControlImage2(RichTextBox2, "c:\weldatec-mimenix\cbpic\p01\TextTitle2.png")
+            FormP01.PictureBox3.BackgroundImage = FormP01.CreateImage("c:\weldatec-mimenix\cbpic\p01\TextTitle2.png")
         End If
 
         Me.Close()
