@@ -54,7 +54,7 @@ Public Class FormB09
 
         FormBc02.RichTextBox1.SelectionAlignment = Windows.Forms.HorizontalAlignment.Center
         FormBc02.RichTextBox1.LanguageOption = RichTextBoxLanguageOptions.UIFonts
-        FormBc02.SaveControlImage(FormBc01.RichTextBox1, "c:\weldatec-mimenix\cbpic\b09\TextTitle0.png")
+        FormBc02.SaveControlImage(FormBc02.RichTextBox1, "c:\weldatec-mimenix\cbpic\b09\TextTitle0.png")
         FormBc02.RichTextBox1.SaveFile("c:\weldatec-mimenix\cbpic\b09\TextTitle0.rtf", RichTextBoxStreamType.RichText)
         System.IO.File.Copy("c:\weldatec-mimenix\cbpic\b09\TextTitle0.rtf", "c:\weldatec-mimenix\cbpic\b09\TextTitle.rtf", True)
         System.IO.File.Copy("c:\weldatec-mimenix\cbpic\b09\TextTitle0.png", "c:\weldatec-mimenix\cbpic\b09\TextTitle.png", True)

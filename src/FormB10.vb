@@ -1445,6 +1445,31 @@ Public Class FormB10
 
     End Sub
 
+    ''' <summary>
+    ''' A click on the board itself, outside the cells, chooses the page colour: the board and the
+    ''' title box take it, as Start sets them together, and PrintPage fills the page with strRGB(0).
+    ''' </summary>
+    Private Sub FormB10_Click(sender As Object, e As EventArgs) Handles Me.Click
+
+        Dim result As DialogResult = ColorDialog1.ShowDialog()
+
+        If result = Windows.Forms.DialogResult.OK Then
+            Me.BackColor = ColorDialog1.Color
+            FormBc01.RichTextBox1.BackColor = ColorDialog1.Color
+
+            Dim R, G, B As Byte
+            With ColorDialog1
+                R = .Color.R
+                G = .Color.G
+                B = .Color.B
+            End With
+
+            strRGB(0) = R & "," & G & "," & B
+
+        End If
+
+    End Sub
+
 
     ''' <summary>
     ''' Draws the whole board on one page in printer units of a hundredth of an inch. It draws the

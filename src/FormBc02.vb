@@ -140,10 +140,10 @@ Public Class FormBc02
     ''' </summary>
     Public Sub SaveControlImage(ByVal c As Control, ByVal file As String)
 
-        ' A lone "〒" on B09 counts as no entry. PictureBox2 is cleared, strB09txt2 is set to
-        ' "new", and the PNG at file stays as it was on disk.
+        ' A lone "〒" on B09 counts as no entry. The address preview PictureBox3 is cleared,
+        ' strB09txt2 is set to "new", and the PNG at file stays as it was on disk.
         If (RichTextBox1.Text = "〒") And (Form3.PaperType.Text = "B09") Then
-            FormB09.PictureBox2.BackgroundImage = Nothing
+            FormB09.PictureBox3.BackgroundImage = Nothing
             FormB09.strB09txt2 = "new"
             Exit Sub
         End If
