@@ -9,6 +9,7 @@ Imports System.Reflection
 Friend Module Ui
     Private ReadOnly Pending As New Queue(Of Action(Of Form))
     Private ReadOnly Unexpected As New List(Of String)
+    Private ReadOnly Answered As New HashSet(Of Form)
     Private WithEvents DialogTimer As New Timer With {.Interval = 100, .Enabled = True}
 
     ''' <summary>The program's default form instances (Form3, Form1, FormB01, ...).</summary>
@@ -125,9 +126,10 @@ Friend Module Ui
     End Sub
 
     Private Sub DialogTimer_Tick(sender As Object, e As EventArgs) Handles DialogTimer.Tick
+        ' A dialog object shows the same form each time it opens; it counts as new once hidden.
+        Answered.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms
-            If f.Visible AndAlso f.Modal AndAlso f.Tag IsNot "answered" Then
-                f.Tag = "answered"
+            If f.Visible AndAlso f.Modal AndAlso Answered.Add(f) Then
                 If Pending.Count > 0 Then
                     Pending.Dequeue()(f)
                 Else
@@ -163,7 +165,9 @@ Friend Module Ui
     End Function
 
     Public Function Cancel() As Action(Of Form)
-        Return Sub(f) f.DialogResult = DialogResult.Cancel
+        Return Sub(f)
+                   If f.CancelButton IsNot Nothing Then Later(f, f.CancelButton) Else f.DialogResult = DialogResult.Cancel
+               End Sub
     End Function
 
     ''' <summary>Answers a message box with the button for result, keeping its text.</summary>
