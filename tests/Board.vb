@@ -29,6 +29,18 @@ Friend Module Board
         If Forms.Form2.Visible Then Click(Forms.Form2.Close_Button)
     End Sub
 
+    ''' <summary>Types text into the title editor that is open and presses its OK button.</summary>
+    Public Sub WriteTitle(text As String)
+        If Forms.FormBc01.Visible Then
+            Forms.FormBc01.RichTextBox1.Text = text
+            MouseDown(Forms.FormBc01.OKButton)
+        Else
+            Assert.IsTrue(Forms.FormBc02.Visible, "a title editor is open")
+            Forms.FormBc02.RichTextBox1.Text = text
+            MouseDown(Forms.FormBc02.OKButton)
+        End If
+    End Sub
+
     Public Function Slot(layout As Object, n As Integer) As PictureBox
         Return CType(layout.Controls.Find("PictureBox" & n, True)(0), PictureBox)
     End Function
@@ -56,13 +68,13 @@ Friend Module Board
         Return n
     End Function
 
-    ''' <summary>Pixels of the page that are neither white nor colour bg.</summary>
+    ''' <summary>Dark pixels (text) in the area; transparent ones are no ink.</summary>
     Public Function Ink(page As Bitmap, area As Rectangle) As Integer
         Dim n As Integer
         For y As Integer = area.Top To area.Bottom - 1 Step 2
             For x As Integer = area.Left To area.Right - 1 Step 2
                 Dim p As Color = page.GetPixel(x, y)
-                If p.R < 128 AndAlso p.G < 128 AndAlso p.B < 128 Then n += 1
+                If p.A > 127 AndAlso p.R < 128 AndAlso p.G < 128 AndAlso p.B < 128 Then n += 1
             Next
         Next
         Return n

@@ -76,25 +76,224 @@ Public Class BoardTests
         Assert.AreEqual("5,128,255", board.strRGB(1))
     End Sub
 
-    ' Job 15 (FormBc01) and the one data folder: the title written for B01 is what Save copies
-    ' and what PrintPage draws.
-    <Test>
-    Public Sub TitleFromFormBc01IsSavedAndPrinted()
-        OpenBoard("B01")
-        Dim board = Forms.FormB01
-        Dim band As New Rectangle(40, 20, 720, 130)
-        Assert.AreEqual(0, Ink(PrintedPage(board), band))
-        Click(board.PictureBox0)
-        Assert.IsTrue(Forms.FormBc01.Visible)
-        Forms.FormBc01.RichTextBox1.Text = "えんそく"
-        MouseDown(Forms.FormBc01.OKButton)
-        Assert.IsNotNull(board.PictureBox0.BackgroundImage)
-        Assert.Greater(Ink(PrintedPage(board), band), 10)
+    ' Job 15 and the one data folder: the title written in the layout's title editor (FormBc01
+    ' for B01 to B04 and B10, FormBc02 for the rest) is what Save copies and PrintPage draws.
+    <TestCase("B01")> <TestCase("B04")> <TestCase("B05")> <TestCase("B08")> <TestCase("B10")>
+    <TestCase("P05")> <TestCase("P06")> <TestCase("P08")>
+    Public Sub TitleIsSavedAndPrinted(code As String)
+        Dim board = OpenBoard(code)
+        Dim page As New Rectangle(0, 0, 850, 1170)
+        Dim before As Integer = Ink(PrintedPage(board), page)
+        Click(Slot(board, 0))
+        WriteTitle("えんそく")
+        Assert.IsNotNull(Slot(board, 0).BackgroundImage)
+        Assert.Greater(Ink(PrintedPage(board), page), before + 10)
         Expect(FileName("title"))
         Expect(Message(DialogResult.OK))
         Click(Forms.Form2.Save_Button)
         AssertAnswered()
-        Assert.AreEqual(File.ReadAllBytes(Disk("C:\weldatec-mimenix\cbpic\b01\TextTitle.png")), File.ReadAllBytes(Disk("C:\weldatec-mimenix\cbpic\b01\title\TextTitle.png")))
-        Assert.AreEqual(File.ReadAllBytes(Disk("C:\weldatec-mimenix\cbpic\b01\TextTitle.rtf")), File.ReadAllBytes(Disk("C:\weldatec-mimenix\cbpic\b01\title\TextTitle.rtf")))
+        Dim folder As String = "C:\weldatec-mimenix\cbpic\" & code & "\"
+        Assert.AreEqual(File.ReadAllBytes(Disk(folder & "TextTitle.png")), File.ReadAllBytes(Disk(folder & "title\TextTitle.png")))
+        Assert.AreEqual(File.ReadAllBytes(Disk(folder & "TextTitle.rtf")), File.ReadAllBytes(Disk(folder & "title\TextTitle.rtf")))
+    End Sub
+
+    ' Job 15, B09: five text fields, each edited in FormBc02 and shown in its own box; the
+    ' bottom title that Start writes is FormBc02's, and an address of only the postal mark clears
+    ' the address and leaves the event name.
+    <Test>
+    Public Sub NoticeFieldsAreWrittenAndAnEmptyAddressIsCleared()
+        OpenBoard("B09")
+        Dim board = Forms.FormB09
+        For Each box As PictureBox In {board.PictureBox0, board.PictureBox2, board.PictureBox3, board.PictureBox4, board.PictureBox5}
+            Click(box)
+            WriteTitle("〒231 みなと")
+            Assert.IsNotNull(box.BackgroundImage, box.Name)
+        Next
+        Click(board.PictureBox3)
+        WriteTitle("〒")
+        Dim address As Bitmap = board.PictureBox3.BackgroundImage
+        Assert.AreEqual(0, Ink(address, New Rectangle(0, 0, address.Width, address.Height)), "address")
+        Dim name As Bitmap = board.PictureBox2.BackgroundImage
+        Assert.Greater(Ink(name, New Rectangle(0, 0, name.Width, name.Height)), 10, "event name")
+
+        ' Start writes the blank bottom title from FormBc02's box, not FormBc01's.
+        Forms.FormBc01.RichTextBox1.Text = "ちがう"
+        Forms.FormBc02.RichTextBox1.Text = ""
+        board.Start()
+        Dim blank As Bitmap = Image.FromFile(Disk("C:\weldatec-mimenix\cbpic\b09\TextTitle.png"))
+        Assert.AreEqual(0, Ink(blank, New Rectangle(0, 0, blank.Width, blank.Height)))
+        blank.Dispose()
+    End Sub
+
+    ' Job 15, P01: the organiser and the contact texts.
+    <Test>
+    Public Sub PostcardOrganiserAndContactAreWritten()
+        OpenBoard("P01")
+        Dim board = Forms.FormP01
+        For Each box As PictureBox In {board.PictureBox2, board.PictureBox3}
+            Click(box)
+            WriteTitle("みなと会")
+            Assert.IsNotNull(box.BackgroundImage, box.Name)
+        Next
+    End Sub
+
+    ' Job 16: a click on the B10 board itself chooses the page colour, which prints.
+    <Test>
+    Public Sub B10PageColourIsChosenByClickingTheBoard()
+        OpenBoard("B10")
+        Dim board = Forms.FormB10
+        Dim chosen As Color = Color.FromArgb(250, 200, 30)
+        Expect(ColorChoice(chosen))
+        Click(board)
+        AssertAnswered()
+        Assert.AreEqual("250,200,30", board.strRGB(0))
+        Assert.AreEqual(chosen.ToArgb(), board.BackColor.ToArgb())
+        Assert.AreEqual(chosen.ToArgb(), Forms.FormBc01.RichTextBox1.BackColor.ToArgb())
+        Assert.AreEqual(chosen.ToArgb(), PrintedPage(board).GetPixel(3, 3).ToArgb())
+        Expect(Cancel())
+        Click(board)
+        AssertAnswered()
+        Assert.AreEqual("250,200,30", board.strRGB(0))
+    End Sub
+
+    ' Job 17: Save, New and Open give back the pictures, frame colours, names and title.
+    <Test>
+    Public Sub OpenRestoresASavedBoard()
+        OpenBoard("B05")
+        Dim board = Forms.FormB05
+        DropFromCatalogue(board.PictureBox1, "c00003.png", Staged)
+        DropFromCatalogue(board.PictureBox12, "c00001.png", Staged)
+        Expect(ColorChoice(Color.FromArgb(0, 99, 200)))
+        Click(board.PictureBox112)
+        ' ASCII: Mono's RichTextBox does not write other characters to RTF so that they read back.
+        Click(board.PictureBox0)
+        WriteTitle("Summer fair")
+        Expect(FileName("summer"))
+        Expect(Message(DialogResult.OK))
+        Click(Forms.Form2.Save_Button)
+        AssertAnswered()
+        Dim folder As String = Disk("C:\weldatec-mimenix\cbpic\b05\summer\")
+        Dim saved() As String = {File.ReadAllText(folder & "framecolor.txt"), File.ReadAllText(folder & "summer.txt")}
+        Assert.AreEqual("b00000.png", File.ReadAllLines(folder & "summer.txt")(2), "a blank slot's name")
+        Dim printed As Integer = Count(PrintedPage(board), Blue)
+
+        Click(Forms.Form2.New_Button)
+        Assert.IsNull(board.PictureBox1.Image)
+        Assert.IsNull(board.PictureBox0.BackgroundImage)
+        Assert.AreEqual("224,224,224", board.strRGB(12))
+
+        Expect(FileName("summer.ccb"))
+        Click(Forms.Form2.Open_Button)
+        AssertAnswered()
+        Assert.AreEqual(Blue.ToArgb(), Colour(board.PictureBox1))
+        Assert.AreEqual(Red.ToArgb(), Colour(board.PictureBox12))
+        Assert.IsNull(board.PictureBox2.Image)
+        Assert.AreEqual({"c00003.png", "c00001.png"}, {board.ImageFileName(1), board.ImageFileName(12)})
+        Assert.AreEqual("0,99,200", board.strRGB(12))
+        Assert.AreEqual(Color.FromArgb(0, 99, 200).ToArgb(), board.PictureBox112.BackColor.ToArgb())
+        Assert.IsNotNull(board.PictureBox0.BackgroundImage)
+        Assert.AreEqual("", Forms.Form2.strKubun)
+        Assert.AreEqual(printed, Count(PrintedPage(board), Blue))
+
+        ' The title editor opens on the restored title, and saving again writes the same files.
+        Click(board.PictureBox0)
+        Assert.AreEqual("Summer fair", Forms.FormBc02.RichTextBox1.Text.TrimEnd())
+        Forms.FormBc02.Close()
+        Expect(FileName("summer"))
+        Expect(Message(DialogResult.OK))
+        Expect(Message(DialogResult.OK))
+        Click(Forms.Form2.Save_Button)
+        AssertAnswered()
+        Assert.AreEqual(saved, {File.ReadAllText(folder & "framecolor.txt"), File.ReadAllText(folder & "summer.txt")})
+        Assert.IsTrue(File.Exists(folder & "image12.png"))
+    End Sub
+
+    ' Job 17: B09's five fields and P01's two texts come back where their editor shows them.
+    <TestCase("B09", 0, 2, 3, 4, 5)>
+    <TestCase("P01", 2, 3)>
+    Public Sub OpenRestoresTitleFields(code As String, ParamArray boxes() As Integer)
+        Dim board = OpenBoard(code)
+        For Each n In boxes
+            Click(Slot(board, n))
+            WriteTitle("Minato " & n)
+        Next
+        Expect(FileName("fields"))
+        Expect(Message(DialogResult.OK))
+        Click(Forms.Form2.Save_Button)
+        AssertAnswered()
+        Click(Forms.Form2.New_Button)
+        Expect(FileName("fields.ccb"))
+        Click(Forms.Form2.Open_Button)
+        AssertAnswered()
+        For Each n In boxes
+            Assert.IsNotNull(Slot(board, n).BackgroundImage, "box " & n)
+        Next
+        Click(Slot(board, boxes(1)))
+        Assert.AreEqual("Minato " & boxes(1), Forms.FormBc02.RichTextBox1.Text.TrimEnd())
+    End Sub
+
+    <Test>
+    Public Sub OpeningABoardWhosePicturesAreGoneSaysSo()
+        OpenBoard("B02")
+        Expect(FileName("gone"))
+        Expect(Message(DialogResult.OK))
+        Click(Forms.Form2.Save_Button)
+        AssertAnswered()
+        Directory.Delete(Disk("C:\weldatec-mimenix\cbpic\b02\gone"), True)
+        Dim said As New List(Of String)
+        Expect(FileName("gone.ccb"))
+        Expect(Message(DialogResult.OK, said))
+        Click(Forms.Form2.Open_Button)
+        AssertAnswered()
+        Assert.AreEqual({"画像ファイルが見つかりません"}, said)
+    End Sub
+
+    ' Job 18: Print goes to the chosen printer on A4, or on postcard paper for P layouts.
+    <TestCase("B01", "595 842")>
+    <TestCase("P04", "432 288")>
+    Public Sub PrintUsesThePaperOfTheLayout(code As String, size As String)
+        OpenBoard(code)
+        Dim tray As String = Environment.GetEnvironmentVariable("CUPS_PDF_DIR")
+        For Each f In Directory.GetFiles(tray) : File.Delete(f) : Next
+        Expect(Accept())
+        Click(Forms.Form2.Print_Button)
+        AssertAnswered()
+        WaitFor(Function() Directory.GetFiles(tray).Length > 0, "the printed page")
+        Dim pdf As String = Encoding.ASCII.GetString(File.ReadAllBytes(Directory.GetFiles(tray)(0)))
+        StringAssert.StartsWith("%PDF", pdf)
+        StringAssert.Contains("/MediaBox [0 0 " & size & "]", pdf)
+    End Sub
+
+    ' Job 18: PDF prints to "Microsoft Print to PDF" into the chosen file.
+    <Test>
+    Public Sub PdfWritesTheChosenFile()
+        OpenBoard("B06")
+        Dim pdf As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "board.pdf")
+        Dim said As New List(Of String)
+        Expect(FileName("board"))
+        Expect(Message(DialogResult.OK, said))
+        Click(Forms.Form2.PDF_Button)
+        AssertAnswered()
+        Assert.AreEqual({"ＰＤＦファイルを作成しました"}, said)
+        Assert.AreEqual("%PDF", Encoding.ASCII.GetString(File.ReadAllBytes(pdf), 0, 4))
+    End Sub
+
+    ' Job 19: Upload opens the upload screen and the editor stays; Select goes back to the paper
+    ' picker; Close closes the editor.
+    <Test>
+    Public Sub UploadSelectAndClose()
+        OpenBoard("B07")
+        Click(Forms.Form2.Upload_Button)
+        Assert.IsTrue(Forms.Form7.Visible)
+        Assert.AreEqual("https://illust-download.example/img_dl/upload.htm", Forms.Form7.WebView21.CoreWebView2.Source)
+        Assert.IsTrue(Forms.Form2.Visible)
+        Forms.Form7.Close()
+        Click(Forms.Form2.Select_Button)
+        Assert.IsTrue(Forms.Form8.Visible)
+        Assert.IsFalse(Forms.Form2.Visible)
+        MouseDown(Forms.Form8.ButtonP03)
+        Assert.IsTrue(Forms.FormP03.Visible)
+        Click(Forms.Form2.Close_Button)
+        Assert.IsFalse(Forms.Form2.Visible)
     End Sub
 End Class
