@@ -278,6 +278,24 @@ Public Class BoardTests
         Assert.AreEqual("%PDF", Encoding.ASCII.GetString(File.ReadAllBytes(pdf), 0, 4))
     End Sub
 
+    ' On a machine whose only printer is another one, the PDF button says it cannot make a PDF.
+    <Test>
+    Public Sub PdfIsRefusedWithoutThePdfPrinter()
+        OpenBoard("B03")
+        Dim said As New List(Of String)
+        Environment.SetEnvironmentVariable("CUPS_STUB_PRINTER", "Office laser")
+        Try
+            Expect(FileName("refused"))
+            Expect(Message(DialogResult.OK, said))
+            Click(Forms.Form2.PDF_Button)
+            AssertAnswered()
+        Finally
+            Environment.SetEnvironmentVariable("CUPS_STUB_PRINTER", Nothing)
+        End Try
+        Assert.AreEqual({"ＰＤＦファイルを作成できません"}, said)
+        Assert.IsFalse(File.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "refused.pdf")))
+    End Sub
+
     ' Job 19: Upload opens the upload screen and the editor stays; Select goes back to the paper
     ' picker; Close closes the editor.
     <Test>

@@ -5,6 +5,7 @@
  * to the real libcups (REAL_CUPS, a full path). cupsPrintFile turns the PostScript that Mono
  * wrote into a PDF with Ghostscript: in place for a PrintToFile job (the file is not one of this
  * library's temp files), else into the folder CUPS_PDF_DIR, named after the document.
+ * CUPS_STUB_PRINTER, when set, names the one printer reported instead.
  */
 #define _GNU_SOURCE
 #include <dlfcn.h>
@@ -29,10 +30,16 @@ static void *real(const char *name)
     return dlsym(lib, name);
 }
 
+static const char *installed(void)
+{
+    const char *name = getenv("CUPS_STUB_PRINTER");
+    return name ? name : PRINTER;
+}
+
 int cupsGetDests(cups_dest_t **dests)
 {
     cups_dest_t *d = calloc(1, sizeof *d);
-    d->name = strdup(PRINTER);
+    d->name = strdup(installed());
     d->is_default = 1;
     *dests = d;
     return 1;
@@ -45,7 +52,7 @@ void cupsFreeDests(int n, cups_dest_t *dests)
     free(dests);
 }
 
-const char *cupsGetDefault(void) { return PRINTER; }
+const char *cupsGetDefault(void) { return installed(); }
 
 /* Like the real call, hands out a temporary copy of the printer's PPD. */
 const char *cupsGetPPD(const char *printer)
@@ -55,7 +62,7 @@ const char *cupsGetPPD(const char *printer)
     size_t n;
     FILE *in, *out;
     int fd;
-    if (!printer || strcmp(printer, PRINTER) != 0)
+    if (!printer || strcmp(printer, installed()) != 0)
         return NULL;
     snprintf(path, sizeof path, "%s/ppdXXXXXX", getenv("TMPDIR") ? getenv("TMPDIR") : "/tmp");
     if ((fd = mkstemp(path)) < 0 || !(in = fopen(PPD_FILE, "r")))
@@ -103,7 +110,7 @@ int cupsPrintFile(const char *printer, const char *file, const char *title, int 
     static int job;
     char pdf[4200], tmp[4200];
     (void)n; (void)o;
-    if (!printer || strcmp(printer, PRINTER) != 0 || !file)
+    if (!printer || strcmp(printer, installed()) != 0 || !file)
         return 0;
     if (temp_name[0] && strcmp(file, temp_name) == 0) {
         const char *dir = getenv("CUPS_PDF_DIR") ? getenv("CUPS_PDF_DIR") : ".";
