@@ -5,11 +5,12 @@ set -euo pipefail
 cd "$(dirname "$0")"
 bash stubs/build.sh
 dotnet build tests -v q -nologo -clp:ErrorsOnly
+packages=$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: *//')
+console=$(ls "$packages"/nunit.consolerunner/*/tools/nunit3-console.exe | tail -1)
 work=$(mktemp -d)
 export WINDRIVE_ROOT="$work/drive" CUPS_PDF_DIR="$work/pdf" HOME="$work/home"
 mkdir -p "$HOME"
 . stubs/env.sh
-console=$(ls ~/.nuget/packages/nunit.consolerunner/*/tools/nunit3-console.exe 2>/dev/null || ls /root/.nuget/packages/nunit.consolerunner/*/tools/nunit3-console.exe | tail -1)
 status=0
 with_stubs mono "$console" tests/bin/Debug/net48/WindowsApplication1.Tests.dll --inprocess \
     --result="$work/result.xml" --noheader "$@" || status=$?
