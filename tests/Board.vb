@@ -41,6 +41,14 @@ Friend Module Board
         End If
     End Sub
 
+    ''' <summary>The text the open title editor shows; it closes the editor.</summary>
+    Public Function TitleText() As String
+        Dim editor As Form = If(Forms.FormBc01.Visible, CType(Forms.FormBc01, Form), Forms.FormBc02)
+        Dim text As String = editor.Controls.Find("RichTextBox1", True)(0).Text.TrimEnd()
+        editor.Close()
+        Return text
+    End Function
+
     Public Function Slot(layout As Object, n As Integer) As PictureBox
         Return CType(layout.Controls.Find("PictureBox" & n, True)(0), PictureBox)
     End Function

@@ -156,56 +156,52 @@ Public Class BoardTests
         Assert.AreEqual("250,200,30", board.strRGB(0))
     End Sub
 
-    ' Job 17: Save, New and Open give back the pictures, frame colours, names and title.
-    <Test>
-    Public Sub OpenRestoresASavedBoard()
-        OpenBoard("B05")
-        Dim board = Forms.FormB05
-        DropFromCatalogue(board.PictureBox1, "c00003.png", Staged)
-        DropFromCatalogue(board.PictureBox12, "c00001.png", Staged)
-        Expect(ColorChoice(Color.FromArgb(0, 99, 200)))
-        Click(board.PictureBox112)
+    ' Job 17: Save, New and Open give back the pictures, frame colours, names and title, each
+    ' layout through its own Save; saving again writes the same files.
+    <TestCase("B01", 9, 19)> <TestCase("B02", 4, 14)> <TestCase("B05", 12, 112)> <TestCase("P04", 3, 13)>
+    Public Sub OpenRestoresASavedBoard(code As String, n As Integer, frame As Integer)
+        Dim board = OpenBoard(code)
+        Dim chosen As Color = Color.FromArgb(0, 99, 200)
+        DropFromCatalogue(Slot(board, n), "c00001.png", Staged)
+        Expect(ColorChoice(chosen))
+        Click(Slot(board, frame))
         ' ASCII: Mono's RichTextBox does not write other characters to RTF so that they read back.
-        Click(board.PictureBox0)
+        Click(Slot(board, 0))
         WriteTitle("Summer fair")
         Expect(FileName("summer"))
         Expect(Message(DialogResult.OK))
         Click(Forms.Form2.Save_Button)
         AssertAnswered()
-        Dim folder As String = Disk("C:\weldatec-mimenix\cbpic\b05\summer\")
+        Dim folder As String = Disk("C:\weldatec-mimenix\cbpic\" & code & "\summer\")
         Dim saved() As String = {File.ReadAllText(folder & "framecolor.txt"), File.ReadAllText(folder & "summer.txt")}
-        Assert.AreEqual("b00000.png", File.ReadAllLines(folder & "summer.txt")(2), "a blank slot's name")
-        Dim printed As Integer = Count(PrintedPage(board), Blue)
+        Assert.AreEqual("b00000.png", File.ReadAllLines(folder & "summer.txt")(If(n = 1, 2, 1)), "a blank slot's name")
+        Dim printed As Integer = Count(PrintedPage(board), Red)
 
         Click(Forms.Form2.New_Button)
-        Assert.IsNull(board.PictureBox1.Image)
-        Assert.IsNull(board.PictureBox0.BackgroundImage)
-        Assert.AreEqual("224,224,224", board.strRGB(12))
+        Assert.IsNull(Slot(board, n).Image)
+        Assert.IsNull(Slot(board, 0).BackgroundImage)
+        Assert.AreNotEqual("0,99,200", board.strRGB(n))
 
         Expect(FileName("summer.ccb"))
         Click(Forms.Form2.Open_Button)
         AssertAnswered()
-        Assert.AreEqual(Blue.ToArgb(), Colour(board.PictureBox1))
-        Assert.AreEqual(Red.ToArgb(), Colour(board.PictureBox12))
-        Assert.IsNull(board.PictureBox2.Image)
-        Assert.AreEqual({"c00003.png", "c00001.png"}, {board.ImageFileName(1), board.ImageFileName(12)})
-        Assert.AreEqual("0,99,200", board.strRGB(12))
-        Assert.AreEqual(Color.FromArgb(0, 99, 200).ToArgb(), board.PictureBox112.BackColor.ToArgb())
-        Assert.IsNotNull(board.PictureBox0.BackgroundImage)
+        Assert.AreEqual(Red.ToArgb(), Colour(Slot(board, n)))
+        Assert.AreEqual("c00001.png", board.ImageFileName(n))
+        Assert.AreEqual("0,99,200", board.strRGB(n))
+        Assert.AreEqual(chosen.ToArgb(), Slot(board, frame).BackColor.ToArgb())
+        Assert.IsNotNull(Slot(board, 0).BackgroundImage)
         Assert.AreEqual("", Forms.Form2.strKubun)
-        Assert.AreEqual(printed, Count(PrintedPage(board), Blue))
+        Assert.AreEqual(printed, Count(PrintedPage(board), Red))
 
-        ' The title editor opens on the restored title, and saving again writes the same files.
-        Click(board.PictureBox0)
-        Assert.AreEqual("Summer fair", Forms.FormBc02.RichTextBox1.Text.TrimEnd())
-        Forms.FormBc02.Close()
+        Click(Slot(board, 0))
+        Assert.AreEqual("Summer fair", TitleText())
         Expect(FileName("summer"))
         Expect(Message(DialogResult.OK))
         Expect(Message(DialogResult.OK))
         Click(Forms.Form2.Save_Button)
         AssertAnswered()
         Assert.AreEqual(saved, {File.ReadAllText(folder & "framecolor.txt"), File.ReadAllText(folder & "summer.txt")})
-        Assert.IsTrue(File.Exists(folder & "image12.png"))
+        Assert.IsTrue(File.Exists(folder & "image" & n.ToString("00") & ".png"))
     End Sub
 
     ' Job 17: B09's five fields and P01's two texts come back where their editor shows them.
@@ -229,7 +225,7 @@ Public Class BoardTests
             Assert.IsNotNull(Slot(board, n).BackgroundImage, "box " & n)
         Next
         Click(Slot(board, boxes(1)))
-        Assert.AreEqual("Minato " & boxes(1), Forms.FormBc02.RichTextBox1.Text.TrimEnd())
+        Assert.AreEqual("Minato " & boxes(1), TitleText())
     End Sub
 
     <Test>
