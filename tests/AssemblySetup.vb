@@ -6,7 +6,7 @@
 Public Class AssemblySetup
     <OneTimeSetUp>
     Public Sub PointAtStandIns()
-        Global.WindowsApplication1.My.MySettings.Default.CatalogueFolder = Environment.GetEnvironmentVariable("CATALOGUE_FOLDER")
+        Global.WindowsApplication1.My.MySettings.Default.Item("CatalogueFolder") = Environment.GetEnvironmentVariable("CATALOGUE_FOLDER")
         Assert.IsNotNull(Environment.GetEnvironmentVariable("WINDRIVE_ROOT"), "run through test.sh")
     End Sub
 End Class

@@ -55,16 +55,13 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("https://illust.example/img_dl/")>  _
-        Public Property CatalogueFolder() As String
+        Public ReadOnly Property CatalogueFolder() As String
             Get
                 Return CType(Me("CatalogueFolder"),String)
             End Get
-            Set
-                Me("CatalogueFolder") = value
-            End Set
         End Property
     End Class
 End Namespace
