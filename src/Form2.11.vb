@@ -36,8 +36,9 @@ Partial Public Class Form2
         ' ImageNN.png goes to slot PictureBoxN through CreateImage, which leaves the file closed,
         ' since a later Save deletes and rewrites it. A missing file leaves that slot empty.
         For i As Integer = 1 To 12
-            If File.Exists(strPass & "Image" & i.ToString("00") & ".png") Then
-                layout.Controls.Find("PictureBox" & i, True)(0).Image = layout.CreateImage(strPass & "Image" & i.ToString("00") & ".png")
+            Dim strImage As String = strPass & "Image" & i.ToString("00") & ".png"
+            If File.Exists(strImage) Then
+                layout.Controls.Find("PictureBox" & i, True)(0).Image = layout.CreateImage(strImage)
             End If
         Next
 

@@ -1,5 +1,5 @@
 # Sourced by start.sh and test.sh: the environment that joins the stand-ins of stubs/ to the
-# program under Mono. DATA_DIR is this machine's drive C: and friends; PDF_DIR the printer's tray.
+# program under Mono. WINDRIVE_ROOT holds drive C: and friends; CUPS_PDF_DIR is the printer's tray.
 stubs=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 export WINDRIVE_ROOT=${WINDRIVE_ROOT:-$HOME/.windrive}
 export CUPS_PDF_DIR=${CUPS_PDF_DIR:-$HOME/PDF}

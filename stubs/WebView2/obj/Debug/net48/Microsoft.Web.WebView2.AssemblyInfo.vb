@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+ef9814cd3ff4523c2ba8fb1aa0fafdfd5424e994"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+b3925fe680e947e0d0824a671e62c489adbf5363"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("Microsoft.Web.WebView2.WinForms"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
