@@ -75,9 +75,13 @@ Public Class Form1
         Dim wc As WebClient = Nothing
         Dim fileUri As New Uri(wvFaleName)
         wc = New WebClient
-        ' The download runs in the background and this call returns at once. A drop loads
-        ' whatever pic.png holds at that moment.
-        wc.DownloadFileAsync(fileUri, strFilePic)
+        ' The download finishes before this call returns, so a drop loads the whole picture.
+        ' If the download fails, the drop is disarmed.
+        Try
+            wc.DownloadFile(fileUri, strFilePic)
+        Catch ex As WebException
+            intDrag = 0
+        End Try
         wc.Dispose()
     End Sub
     ''' <summary>
@@ -427,9 +431,9 @@ L0:
 
 
         With PictureBox3
-            ' AutoSize applies only while the drop is handled; the cleanup at L0 sets Zoom
-            ' again.
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            ' Zoom is kept while the drop is handled, so the box keeps its layout size; the
+            ' cleanup at L0 sets Zoom again.
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox3, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -578,8 +582,8 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Same steps as PictureBox1_DragDrop, for slot 4 and Image04.png. Here AutoSize is set
-    ''' only for moves.
+    ''' Same steps as PictureBox1_DragDrop, for slot 4 and Image04.png. Here Zoom is set
+    ''' again only for moves.
     ''' </summary>
     Private Sub PictureBox4_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictureBox4.DragDrop
         On Error GoTo L0
@@ -587,7 +591,7 @@ L0:
 
         With PictureBox4
             If intMove = 1 Then
-                .SizeMode = PictureBoxSizeMode.AutoSize
+                .SizeMode = PictureBoxSizeMode.Zoom
                 SChangeImage(PictureBox4, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
                 If ImageFileName(0) <> "" Then
@@ -681,7 +685,7 @@ L0:
         Dim dropFiles() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox5
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox5, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -773,7 +777,7 @@ L0:
         Dim dropFiles() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox6
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox6, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1043,6 +1047,11 @@ L0:
 
         objSW.Write(A(1) + ControlChars.NewLine + A(2))
         objSW.Close()
+        For i1 As Integer = 1 To 10
+            If ImageFileName(i1) = "c00000.png" Then
+                ImageFileName(i1) = ""
+            End If
+        Next
         MessageBox.Show("保存しました", "コミュニケーションカード")
 
     End Sub
@@ -1058,7 +1067,9 @@ L0:
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim bmp As Image
         Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
-        bmp = Image.FromStream(fs)
+        Using img As Image = Image.FromStream(fs)
+            bmp = New Bitmap(img)
+        End Using
         fs.Close()
         Return bmp
     End Function
@@ -1152,6 +1163,9 @@ L0:
         ' VB's = and <> treat Nothing the same as "" in CheckPic and PictureNameCheck.
         For i1 As Integer = 1 To 10
             ImageFileName(i1) = objSR.ReadLine()
+            If ImageFileName(i1) = "c00000.png" Then
+                ImageFileName(i1) = ""
+            End If
         Next
         objSR.Close()
     End Sub
@@ -1163,7 +1177,6 @@ L0:
     Private Sub Print_Button_Click(sender As Object, e As EventArgs) Handles Print_Button.Click
         Dim docToPrint As New PrintDocument()
         docToPrint = PrintDocument1
-        AddHandler PrintDocument1.PrintPage, AddressOf PrintDocument1_PrintPage
 
         Dim printDialog1 As New PrintDialog()
         printDialog1.Document = docToPrint
@@ -1346,7 +1359,7 @@ L0:
         Dim dropFiles() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox7
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox7, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1384,7 +1397,7 @@ L0:
         Dim dropFiles() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox8
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox8, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1422,7 +1435,7 @@ L0:
         Dim dropFiles() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox9
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox9, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1460,7 +1473,7 @@ L0:
         Dim dropFiles() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox10
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox10, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1842,7 +1855,6 @@ L0:
 
         Dim docToPrint As New PrintDocument()
         docToPrint = PrintDocument1
-        AddHandler PrintDocument1.PrintPage, AddressOf PrintDocument1_PrintPage
         PrintPreviewDialog1.Document = PrintDocument1
         Dim strPrint As String = "Microsoft Print to PDF"
         Dim bIsInstalled As Boolean
@@ -1867,7 +1879,6 @@ L0:
             ' argument unchanged, so the PDF goes where the user chose. For example,
             ' Combine(Documents folder, "D:\cards\a.pdf") gives D:\cards\a.pdf.
             docToPrint.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderName, fileName)
-            AddHandler PrintDocument1.PrintPage, AddressOf PrintDocument1_PrintPage
             docToPrint.Print()
 
             MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションカード")
@@ -1879,6 +1890,7 @@ L0:
         ' An empty name selects the default printer again. This line runs only after an
         ' export; the early exits skip it.
         docToPrint.PrinterSettings.PrinterName = ""
+        docToPrint.PrinterSettings.PrintToFile = False
     End Sub
     ''' <summary>
     ''' The environment is created with its own user data folder and passed to

@@ -98,6 +98,19 @@ Public Class CardTests
         Assert.AreEqual("c00003.png", card.ImageFileName(10))
     End Sub
 
+    ' Job 7 after a save: the blank slots' placeholder names do not take a moved picture's name.
+    <Test>
+    Public Sub PictureMovedAfterSavingKeepsItsName()
+        Dim card = Forms.Form1
+        DropFromCatalogue(card.PictureBox1, "c00001.png", Staged)
+        Expect(FileName("moved"))
+        Expect(Message(DialogResult.OK))
+        Click(card.Save_Button)
+        AssertAnswered()
+        DragPicture(card.PictureBox1, card.PictureBox3)
+        Assert.AreEqual({"", "", "c00001.png"}, {card.ImageFileName(1), card.ImageFileName(2), card.ImageFileName(3)})
+    End Sub
+
     ' Saving over a card replaces its pictures: a slot emptied since leaves no old picture.
     <Test>
     Public Sub SavingOverACardDropsPicturesNoLongerThere()
