@@ -6,7 +6,8 @@ Partial Public Class Form2
     ''' a .ccb name and recreates the folder cbpic\&lt;layout&gt;\&lt;name&gt;\ under
     ''' strPathMain, then fills it with title files, slot images and, for most layouts,
     ''' framecolor.txt and a name list. Last, it writes the .ccb that points to that folder.
-    ''' Only Cancel in the dialog leaves before any file is touched.
+    ''' Only Cancel in the dialog, or a layout with no save branch, leaves before any file is
+    ''' touched.
     ''' </summary>
     Private Sub Save_Button_Click(sender As Object, e As EventArgs) Handles Save_Button.Click
 
@@ -1650,6 +1651,8 @@ Partial Public Class Form2
                 System.IO.File.Copy("c:\weldatec-mimenix\cbpic\p01\TextTitle2.rtf", filepath & "TextTitle2.rtf", True)
 
             Case "P02"
+                MessageBox.Show("このレイアウトは保存できません", "コミュニケーションボード")
+                Exit Sub
 
             ' P03 writes images for slots 1 and 2. It is the first P layout here whose text
             ' files fit in a single string.
@@ -2675,13 +2678,19 @@ Partial Public Class Form2
                 sw2.Close()
 
             Case "P15"
+                MessageBox.Show("このレイアウトは保存できません", "コミュニケーションボード")
+                Exit Sub
 
             Case "P16"
+                MessageBox.Show("このレイアウトは保存できません", "コミュニケーションボード")
+                Exit Sub
 
             Case Else
+                MessageBox.Show("このレイアウトは保存できません", "コミュニケーションボード")
+                Exit Sub
 
         End Select
-        ' Every branch that finishes without an exception reaches this message. Cancel in a
+        ' Every branch that saves and finishes without an exception reaches this message. Cancel in a
         ' dialog leaves through Exit Sub before it. An exception inside a branch skips the
         ' message, and any files written up to that point stay on disk.
         MessageBox.Show("保存しました", "コミュニケーションボード")
