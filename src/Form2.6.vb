@@ -14,74 +14,62 @@ Partial Public Class Form2
         ' matches none of the codes below, and the dialog then opens on it.
         Dim pd As New PrintDocument()
 
-        ' Matching is on the exact code text. Each case takes the layout form's document as it is
-        ' and wires that form's page handler to it.
+        ' Matching is on the exact code text. Each case takes the layout form's document as it is;
+        ' that form's Handles clause already wires its page handler to it.
         Select Case Form3.PaperType.Text
             ' The B codes keep whatever page settings their document already has. Only the P codes
             ' override paper size and orientation.
             Case "B01"
                 pd = FormB01.PrintDocument1
 
-                AddHandler FormB01.PrintDocument1.PrintPage, AddressOf FormB01.PrintDocument1_PrintPage
                 ' The preview dialog is not shown here. Pointing it at the same document keeps
                 ' that form's preview on the settings chosen in this method.
                 FormB01.PrintPreviewDialog1.Document = FormB01.PrintDocument1
             Case "B02"
                 pd = FormB02.PrintDocument1
 
-                AddHandler FormB02.PrintDocument1.PrintPage, AddressOf FormB02.PrintDocument1_PrintPage
                 FormB02.PrintPreviewDialog1.Document = FormB02.PrintDocument1
             Case "B03"
                 pd = FormB03.PrintDocument1
 
-                AddHandler FormB03.PrintDocument1.PrintPage, AddressOf FormB03.PrintDocument1_PrintPage
                 FormB03.PrintPreviewDialog1.Document = FormB03.PrintDocument1
             Case "B04"
                 pd = FormB04.PrintDocument1
 
-                AddHandler FormB04.PrintDocument1.PrintPage, AddressOf FormB04.PrintDocument1_PrintPage
                 FormB04.PrintPreviewDialog1.Document = FormB04.PrintDocument1
             Case "B05"
                 pd = FormB05.PrintDocument1
 
-                AddHandler FormB05.PrintDocument1.PrintPage, AddressOf FormB05.PrintDocument1_PrintPage
                 FormB05.PrintPreviewDialog1.Document = FormB05.PrintDocument1
             Case "B06"
                 pd = FormB06.PrintDocument1
 
-                AddHandler FormB06.PrintDocument1.PrintPage, AddressOf FormB06.PrintDocument1_PrintPage
                 FormB06.PrintPreviewDialog1.Document = FormB06.PrintDocument1
             Case "B07"
                 pd = FormB07.PrintDocument1
 
-                AddHandler FormB07.PrintDocument1.PrintPage, AddressOf FormB07.PrintDocument1_PrintPage
                 FormB07.PrintPreviewDialog1.Document = FormB07.PrintDocument1
             Case "B08"
                 pd = FormB08.PrintDocument1
 
-                AddHandler FormB08.PrintDocument1.PrintPage, AddressOf FormB08.PrintDocument1_PrintPage
                 FormB08.PrintPreviewDialog1.Document = FormB08.PrintDocument1
             Case "B09"
                 pd = FormB09.PrintDocument1
 
-                AddHandler FormB09.PrintDocument1.PrintPage, AddressOf FormB09.PrintDocument1_PrintPage
                 FormB09.PrintPreviewDialog1.Document = FormB09.PrintDocument1
             Case "B10"
                 pd = FormB10.PrintDocument1
 
-                AddHandler FormB10.PrintDocument1.PrintPage, AddressOf FormB10.PrintDocument1_PrintPage
                 FormB10.PrintPreviewDialog1.Document = FormB10.PrintDocument1
             Case "B11"
                 pd = FormB11.PrintDocument1
 
-                AddHandler FormB11.PrintDocument1.PrintPage, AddressOf FormB11.PrintDocument1_PrintPage
                 FormB11.PrintPreviewDialog1.Document = FormB11.PrintDocument1
             ' Every P code applies the same postcard size and landscape orientation after taking
             ' its document.
             Case "P01"
                 pd = FormP01.PrintDocument1
 
-                AddHandler FormP01.PrintDocument1.PrintPage, AddressOf FormP01.PrintDocument1_PrintPage
                 FormP01.PrintPreviewDialog1.Document = FormP01.PrintDocument1
 
                 ' PaperSize takes hundredths of an inch, so 400 by 600 is a 4 by 6 inch card. With
@@ -94,7 +82,6 @@ Partial Public Class Form2
             Case "P02"
                 pd = FormP02.PrintDocument1
 
-                AddHandler FormP02.PrintDocument1.PrintPage, AddressOf FormP02.PrintDocument1_PrintPage
                 FormP02.PrintPreviewDialog1.Document = FormP02.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -103,7 +90,6 @@ Partial Public Class Form2
             Case "P03"
                 pd = FormP03.PrintDocument1
 
-                AddHandler FormP03.PrintDocument1.PrintPage, AddressOf FormP03.PrintDocument1_PrintPage
                 FormP03.PrintPreviewDialog1.Document = FormP03.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -112,7 +98,6 @@ Partial Public Class Form2
             Case "P04"
                 pd = FormP04.PrintDocument1
 
-                AddHandler FormP04.PrintDocument1.PrintPage, AddressOf FormP04.PrintDocument1_PrintPage
                 FormP04.PrintPreviewDialog1.Document = FormP04.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -121,7 +106,6 @@ Partial Public Class Form2
             Case "P05"
                 pd = FormP05.PrintDocument1
 
-                AddHandler FormP05.PrintDocument1.PrintPage, AddressOf FormP05.PrintDocument1_PrintPage
                 FormP05.PrintPreviewDialog1.Document = FormP05.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -130,7 +114,6 @@ Partial Public Class Form2
             Case "P06"
                 pd = FormP06.PrintDocument1
 
-                AddHandler FormP06.PrintDocument1.PrintPage, AddressOf FormP06.PrintDocument1_PrintPage
                 FormP06.PrintPreviewDialog1.Document = FormP06.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -139,7 +122,6 @@ Partial Public Class Form2
             Case "P07"
                 pd = FormP07.PrintDocument1
 
-                AddHandler FormP07.PrintDocument1.PrintPage, AddressOf FormP07.PrintDocument1_PrintPage
                 FormP07.PrintPreviewDialog1.Document = FormP07.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -148,7 +130,6 @@ Partial Public Class Form2
             Case "P08"
                 pd = FormP08.PrintDocument1
 
-                AddHandler FormP08.PrintDocument1.PrintPage, AddressOf FormP08.PrintDocument1_PrintPage
                 FormP08.PrintPreviewDialog1.Document = FormP08.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -157,7 +138,6 @@ Partial Public Class Form2
             Case "P09"
                 pd = FormP09.PrintDocument1
 
-                AddHandler FormP09.PrintDocument1.PrintPage, AddressOf FormP09.PrintDocument1_PrintPage
                 FormP09.PrintPreviewDialog1.Document = FormP09.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -166,7 +146,6 @@ Partial Public Class Form2
             Case "P10"
                 pd = FormP10.PrintDocument1
 
-                AddHandler FormP10.PrintDocument1.PrintPage, AddressOf FormP10.PrintDocument1_PrintPage
                 FormP10.PrintPreviewDialog1.Document = FormP10.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -175,7 +154,6 @@ Partial Public Class Form2
             Case "P11"
                 pd = FormP11.PrintDocument1
 
-                AddHandler FormP11.PrintDocument1.PrintPage, AddressOf FormP11.PrintDocument1_PrintPage
                 FormP11.PrintPreviewDialog1.Document = FormP11.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -184,7 +162,6 @@ Partial Public Class Form2
             Case "P12"
                 pd = FormP12.PrintDocument1
 
-                AddHandler FormP12.PrintDocument1.PrintPage, AddressOf FormP12.PrintDocument1_PrintPage
                 FormP12.PrintPreviewDialog1.Document = FormP12.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -193,7 +170,6 @@ Partial Public Class Form2
             Case "P13"
                 pd = FormP13.PrintDocument1
 
-                AddHandler FormP13.PrintDocument1.PrintPage, AddressOf FormP13.PrintDocument1_PrintPage
                 FormP13.PrintPreviewDialog1.Document = FormP13.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -202,7 +178,6 @@ Partial Public Class Form2
             Case "P14"
                 pd = FormP14.PrintDocument1
 
-                AddHandler FormP14.PrintDocument1.PrintPage, AddressOf FormP14.PrintDocument1_PrintPage
                 FormP14.PrintPreviewDialog1.Document = FormP14.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -211,7 +186,6 @@ Partial Public Class Form2
             Case "P15"
                 pd = FormP15.PrintDocument1
 
-                AddHandler FormP15.PrintDocument1.PrintPage, AddressOf FormP15.PrintDocument1_PrintPage
                 FormP15.PrintPreviewDialog1.Document = FormP15.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -220,7 +194,6 @@ Partial Public Class Form2
             Case "P16"
                 pd = FormP16.PrintDocument1
 
-                AddHandler FormP16.PrintDocument1.PrintPage, AddressOf FormP16.PrintDocument1_PrintPage
                 FormP16.PrintPreviewDialog1.Document = FormP16.PrintDocument1
 
                 Dim customPaperSize As New PaperSize("Postcard", 400, 600)
@@ -229,11 +202,13 @@ Partial Public Class Form2
         End Select
 
         ' The dialog is bound to pd, so the printer the user picks is written into the chosen
-        ' layout's document.
+        ' layout's document. A PDF export leaves PrintToFile on in that document, so it is cleared
+        ' here and the page goes to the printer.
+        pd.PrinterSettings.PrintToFile = False
         Dim pdiag As New PrintDialog With {.Document = pd}
 
-        ' Printing happens only on OK. On cancel, the handler, page settings and counter reset
-        ' from above remain in place.
+        ' Printing happens only on OK. On cancel, the page settings and counter reset from above
+        ' remain in place.
         If pdiag.ShowDialog() = DialogResult.OK Then
             pd.Print()
         End If
