@@ -20,8 +20,7 @@ Partial Public Class Form2
                 FormBc01.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB01.PictureBox0.BackgroundImage = Nothing
-                If FormBc01.RichTextBox1.Text <> Nothing Then
+                If FormB01.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB01.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB01.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -40,8 +39,7 @@ Partial Public Class Form2
                 FormBc01.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB02.PictureBox0.BackgroundImage = Nothing
-                If FormBc01.RichTextBox1.Text <> Nothing Then
+                If FormB02.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB02.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB02.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -53,8 +51,7 @@ Partial Public Class Form2
                 FormBc01.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB03.PictureBox0.BackgroundImage = Nothing
-                If FormBc01.RichTextBox1.Text <> Nothing Then
+                If FormB03.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB03.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB03.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -66,8 +63,7 @@ Partial Public Class Form2
                 FormBc01.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB04.PictureBox0.BackgroundImage = Nothing
-                If FormBc01.RichTextBox1.Text <> Nothing Then
+                If FormB04.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB04.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB04.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -81,8 +77,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB05.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormB05.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB05.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB05.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -94,8 +89,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB06.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormB06.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB06.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB06.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -107,8 +101,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB07.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormB07.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB07.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB07.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -120,8 +113,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB08.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormB08.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB08.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB08.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -135,8 +127,7 @@ Partial Public Class Form2
                 FormBc03.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB09.PictureBox2.BackgroundImage = Nothing
-                If FormBc03.RichTextBox1.Text <> Nothing Then
+                If FormB09.PictureBox2.BackgroundImage IsNot Nothing Then
                     FormB09.PictureBox2.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB09.PictureBox2.BackgroundImage = Nothing
                 End If
@@ -144,8 +135,7 @@ Partial Public Class Form2
                 FormBc03.RichTextBox2.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB09.PictureBox3.BackgroundImage = Nothing
-                If FormBc03.RichTextBox2.Text <> Nothing Then
+                If FormB09.PictureBox3.BackgroundImage IsNot Nothing Then
                     FormB09.PictureBox3.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB09.PictureBox3.BackgroundImage = Nothing
                 End If
@@ -153,8 +143,7 @@ Partial Public Class Form2
                 FormBc03.RichTextBox3.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB09.PictureBox4.BackgroundImage = Nothing
-                If FormBc03.RichTextBox3.Text <> Nothing Then
+                If FormB09.PictureBox4.BackgroundImage IsNot Nothing Then
                     FormB09.PictureBox4.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB09.PictureBox4.BackgroundImage = Nothing
                 End If
@@ -162,8 +151,7 @@ Partial Public Class Form2
                 FormBc03.RichTextBox4.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB09.PictureBox5.BackgroundImage = Nothing
-                If FormBc03.RichTextBox4.Text <> Nothing Then
+                If FormB09.PictureBox5.BackgroundImage IsNot Nothing Then
                     FormB09.PictureBox5.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB09.PictureBox5.BackgroundImage = Nothing
                 End If
@@ -175,8 +163,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB09.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormB09.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB09.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB09.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -203,8 +190,7 @@ Partial Public Class Form2
                 FormBc01.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB10.PictureBox0.BackgroundImage = Nothing
-                If FormBc01.RichTextBox1.Text <> Nothing Then
+                If FormB10.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB10.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB10.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -217,8 +203,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormB11.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormB11.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormB11.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormB11.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -232,16 +217,14 @@ Partial Public Class Form2
                 FormPc01.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP01.PictureBox2.BackgroundImage = Nothing
-                If FormPc01.RichTextBox1.Text <> Nothing Then
+                If FormP01.PictureBox2.BackgroundImage IsNot Nothing Then
                     FormP01.PictureBox2.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP01.PictureBox2.BackgroundImage = Nothing
                 End If
                 FormPc01.RichTextBox2.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP01.PictureBox3.BackgroundImage = Nothing
-                If FormPc01.RichTextBox2.Text <> Nothing Then
+                If FormP01.PictureBox3.BackgroundImage IsNot Nothing Then
                     FormP01.PictureBox3.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP01.PictureBox3.BackgroundImage = Nothing
                 End If
@@ -259,8 +242,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP03.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP03.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP03.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP03.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -272,8 +254,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP04.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP04.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP04.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP04.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -285,8 +266,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP05.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP05.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP05.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP05.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -298,8 +278,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP06.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP06.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP06.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP06.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -312,8 +291,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP07.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP07.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP07.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP07.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -326,8 +304,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP08.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP08.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP08.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP08.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -339,8 +316,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP09.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP09.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP09.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP09.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -352,8 +328,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP10.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP10.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP10.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP10.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -365,8 +340,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP11.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP11.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP11.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP11.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -378,8 +352,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP12.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP12.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP12.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP12.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -391,8 +364,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP13.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP13.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP13.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP13.PictureBox0.BackgroundImage = Nothing
                 End If
@@ -404,8 +376,7 @@ Partial Public Class Form2
                 FormBc02.RichTextBox1.Text = Nothing
 
                 'クリアを追加すればいちいち❌押さなくてすむ
-                FormP14.PictureBox0.BackgroundImage = Nothing
-                If FormBc02.RichTextBox1.Text <> Nothing Then
+                If FormP14.PictureBox0.BackgroundImage IsNot Nothing Then
                     FormP14.PictureBox0.BackgroundImage.Dispose() '.net用 別名で保存する場合の一時ファイル消去の方法
                     FormP14.PictureBox0.BackgroundImage = Nothing
                 End If
