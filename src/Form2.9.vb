@@ -52,7 +52,6 @@ Partial Public Class Form2
                 ' sub ends.
                 doc = FormB01.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB01.PrintDocument1.PrintPage, AddressOf FormB01.PrintDocument1_PrintPage
 
                 ' The form's preview dialog is given the same document object, so it sees the
                 ' printer settings made here.
@@ -88,7 +87,6 @@ Partial Public Class Form2
                     ' Combine("C:\Users\Public\Documents", "D:\Boards\lunch.pdf") gives
                     ' "D:\Boards\lunch.pdf".
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB01.PrintDocument1_PrintPage
                     ' Print runs synchronously, raising PrintPage for each page. If the file
                     ' cannot be written, control goes to label 100 and the success message below
                     ' is not shown.
@@ -107,7 +105,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB02.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB02.PrintDocument1.PrintPage, AddressOf FormB02.PrintDocument1_PrintPage
 
                 FormB02.PrintPreviewDialog1.Document = FormB02.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -130,7 +127,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB02.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -145,7 +141,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB03.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB03.PrintDocument1.PrintPage, AddressOf FormB03.PrintDocument1_PrintPage
 
                 FormB03.PrintPreviewDialog1.Document = FormB03.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -166,7 +161,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB03.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -179,7 +173,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB04.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB04.PrintDocument1.PrintPage, AddressOf FormB04.PrintDocument1_PrintPage
 
                 FormB04.PrintPreviewDialog1.Document = FormB04.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -200,7 +193,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB04.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -213,7 +205,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB05.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB05.PrintDocument1.PrintPage, AddressOf FormB05.PrintDocument1_PrintPage
 
                 FormB05.PrintPreviewDialog1.Document = FormB05.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -234,7 +225,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB05.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -247,7 +237,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB06.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB06.PrintDocument1.PrintPage, AddressOf FormB06.PrintDocument1_PrintPage
 
                 FormB06.PrintPreviewDialog1.Document = FormB06.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -268,7 +257,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB06.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -281,7 +269,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB07.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB07.PrintDocument1.PrintPage, AddressOf FormB07.PrintDocument1_PrintPage
 
                 FormB07.PrintPreviewDialog1.Document = FormB07.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -302,7 +289,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB07.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -315,7 +301,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB08.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB08.PrintDocument1.PrintPage, AddressOf FormB08.PrintDocument1_PrintPage
 
                 FormB08.PrintPreviewDialog1.Document = FormB08.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -336,7 +321,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB08.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -349,7 +333,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB09.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB09.PrintDocument1.PrintPage, AddressOf FormB09.PrintDocument1_PrintPage
 
                 FormB09.PrintPreviewDialog1.Document = FormB09.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -370,7 +353,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB09.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -383,7 +365,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB10.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB10.PrintDocument1.PrintPage, AddressOf FormB10.PrintDocument1_PrintPage
 
                 FormB10.PrintPreviewDialog1.Document = FormB10.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -404,7 +385,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB10.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -418,7 +398,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormB11.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormB11.PrintDocument1.PrintPage, AddressOf FormB11.PrintDocument1_PrintPage
 
                 FormB11.PrintPreviewDialog1.Document = FormB11.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -439,7 +418,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrinterName = prnName
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormB11.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -455,7 +433,6 @@ Partial Public Class Form2
                 ' stays on that form's document.
                 doc = FormP01.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP01.PrintDocument1.PrintPage, AddressOf FormP01.PrintDocument1_PrintPage
 
                 FormP01.PrintPreviewDialog1.Document = FormP01.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -488,7 +465,6 @@ Partial Public Class Form2
                     doc.PrinterSettings.PrintToFile = True
                     ' As in B01, the result of Combine is the full path from the dialog.
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP01.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -504,7 +480,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP02.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP02.PrintDocument1.PrintPage, AddressOf FormP02.PrintDocument1_PrintPage
 
                 FormP02.PrintPreviewDialog1.Document = FormP02.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -528,7 +503,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP02.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -541,7 +515,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP03.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP03.PrintDocument1.PrintPage, AddressOf FormP03.PrintDocument1_PrintPage
 
                 FormP03.PrintPreviewDialog1.Document = FormP03.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -565,7 +538,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP03.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -578,7 +550,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP04.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP04.PrintDocument1.PrintPage, AddressOf FormP04.PrintDocument1_PrintPage
 
                 FormP04.PrintPreviewDialog1.Document = FormP04.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -602,7 +573,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP04.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -615,7 +585,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP05.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP05.PrintDocument1.PrintPage, AddressOf FormP05.PrintDocument1_PrintPage
 
                 FormP05.PrintPreviewDialog1.Document = FormP05.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -639,7 +608,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP05.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -652,7 +620,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP06.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP06.PrintDocument1.PrintPage, AddressOf FormP06.PrintDocument1_PrintPage
 
                 FormP06.PrintPreviewDialog1.Document = FormP06.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -676,7 +643,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP06.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -689,7 +655,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP07.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP07.PrintDocument1.PrintPage, AddressOf FormP07.PrintDocument1_PrintPage
 
                 FormP07.PrintPreviewDialog1.Document = FormP07.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -713,7 +678,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP07.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -726,7 +690,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP08.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP08.PrintDocument1.PrintPage, AddressOf FormP08.PrintDocument1_PrintPage
 
                 FormP08.PrintPreviewDialog1.Document = FormP08.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -750,7 +713,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP08.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -763,7 +725,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP09.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP09.PrintDocument1.PrintPage, AddressOf FormP09.PrintDocument1_PrintPage
 
                 FormP09.PrintPreviewDialog1.Document = FormP09.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -787,7 +748,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP09.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -800,7 +760,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP10.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP10.PrintDocument1.PrintPage, AddressOf FormP10.PrintDocument1_PrintPage
 
                 FormP10.PrintPreviewDialog1.Document = FormP10.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -824,7 +783,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP10.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -837,7 +795,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP11.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP11.PrintDocument1.PrintPage, AddressOf FormP11.PrintDocument1_PrintPage
 
                 FormP11.PrintPreviewDialog1.Document = FormP11.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -861,7 +818,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP11.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -875,7 +831,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP12.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP12.PrintDocument1.PrintPage, AddressOf FormP12.PrintDocument1_PrintPage
 
                 FormP12.PrintPreviewDialog1.Document = FormP12.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -899,7 +854,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP12.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -912,7 +866,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP13.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP13.PrintDocument1.PrintPage, AddressOf FormP13.PrintDocument1_PrintPage
 
                 FormP13.PrintPreviewDialog1.Document = FormP13.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -936,7 +889,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP13.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -949,7 +901,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP14.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP14.PrintDocument1.PrintPage, AddressOf FormP14.PrintDocument1_PrintPage
 
                 FormP14.PrintPreviewDialog1.Document = FormP14.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -973,7 +924,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP14.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -986,7 +936,6 @@ Partial Public Class Form2
                 Dim doc As New System.Drawing.Printing.PrintDocument
                 doc = FormP15.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP15.PrintDocument1.PrintPage, AddressOf FormP15.PrintDocument1_PrintPage
 
                 FormP15.PrintPreviewDialog1.Document = FormP15.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -1010,7 +959,6 @@ Partial Public Class Form2
                     doc.DefaultPageSettings.Landscape = True
                     doc.PrinterSettings.PrintToFile = True
                     doc.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc.PrintPage, AddressOf FormP15.PrintDocument1_PrintPage
                     doc.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
@@ -1026,7 +974,6 @@ Partial Public Class Form2
                 ' that form's document.
                 doc1 = FormP16.PrintDocument1
                 Dim installed As Boolean = False
-                AddHandler FormP16.PrintDocument1.PrintPage, AddressOf FormP16.PrintDocument1_PrintPage
 
                 FormP16.PrintPreviewDialog1.Document = FormP16.PrintDocument1
                 '印刷を行いたいプリンタ名称を入力
@@ -1052,7 +999,6 @@ Partial Public Class Form2
                     doc1.DefaultPageSettings.Landscape = True
                     doc1.PrinterSettings.PrintToFile = True
                     doc1.PrinterSettings.PrintFileName = System.IO.Path.Combine(folderPath, filePath)
-                    AddHandler doc1.PrintPage, AddressOf FormP16.PrintDocument1_PrintPage
                     doc1.Print() 'Printメソッドを呼ぶと印刷が開始される
                     MessageBox.Show("ＰＤＦファイルを作成しました", "コミュニケーションボード")
                 Else
