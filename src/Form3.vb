@@ -78,24 +78,37 @@ Public Class Form3
             Dim zipFilePath As String = dialog.FileName
             Dim extractPath As String = "C:\weldatec-mimenix"
 
+            Dim backupPath As String = Nothing
             Try
                 ' ExtractToDirectory throws if a file it writes already exists, so the whole data
-                ' folder is removed before extracting. If extraction then fails, the folder is
-                ' left empty or partly filled.
+                ' folder is moved aside before extracting. If extraction then fails, the folder is
+                ' moved back.
                 If Directory.Exists(extractPath) Then
-                    Directory.Delete(extractPath, True) ' 既存のフォルダを削除
+                    backupPath = extractPath & "_" & Guid.NewGuid().ToString("N")
+                    Directory.Move(extractPath, backupPath) ' 既存のフォルダを退避
                 End If
 
                 Directory.CreateDirectory(extractPath) ' 解凍後のフォルダを作成
 
                 IO.Compression.ZipFile.ExtractToDirectory(zipFilePath, extractPath) ' zipファイルを解凍
 
+                If backupPath IsNot Nothing Then
+                    Directory.Delete(backupPath, True)
+                End If
+
                 MessageBox.Show("バックアップファイルを復元しました。", "復元", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
+                If backupPath IsNot Nothing AndAlso Directory.Exists(backupPath) Then
+                    If Directory.Exists(extractPath) Then
+                        Directory.Delete(extractPath, True)
+                    End If
+                    Directory.Move(backupPath, extractPath)
+                End If
                 Beep()
                 MessageBox.Show("バックアップファイルの復元に失敗しました。: " & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
+        dialog.Dispose()
     End Sub
 
     ''' <summary>

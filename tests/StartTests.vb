@@ -61,4 +61,21 @@ Public Class StartTests
         Assert.IsTrue(File.Exists(card))
         Assert.IsFalse(File.Exists(Disk("C:\weldatec-mimenix\stray.txt")))
     End Sub
+
+    ' Job 4: a file that is not a backup leaves the data folder as it was.
+    <Test>
+    Public Sub RestoringAFileThatIsNoBackupKeepsTheData()
+        Forms.Form3.Show()
+        Dim kept As String = Disk("C:\weldatec-mimenix\kept.txt")
+        File.WriteAllText(kept, "data")
+        Dim zip As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "broken.zip")
+        File.WriteAllText(zip, "not a zip")
+        Dim said As New List(Of String)
+        Expect(FileName(zip))
+        Expect(Message(DialogResult.OK, said))
+        MouseDown(Forms.Form3.RestoreButton)
+        AssertAnswered()
+        StringAssert.StartsWith("バックアップファイルの復元に失敗しました。", said(0))
+        Assert.AreEqual("data", File.ReadAllText(kept))
+    End Sub
 End Class
