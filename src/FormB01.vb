@@ -34,10 +34,11 @@ Public Class FormB01
     ''' way Image.FromFile holds it. The drop handlers delete the file right after calling this.
     ''' </summary>
     Shared Function CreateImage(ByVal filename As String) As Image
-        Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
-        fs.Close()
-        Return img
+        Using fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
+            Using img As Image = Image.FromStream(fs)
+                Return New Bitmap(img)
+            End Using
+        End Using
     End Function
 
     ''' <summary>
@@ -94,7 +95,7 @@ Public Class FormB01
 
         For i As Integer = 0 To 10 - 1
             ImageFileName(i) = ""
-            strRGB(i) = "224,224,224"
+            strRGB(i) = "210,210,210"
         Next
         ' Slot 0 is the page background, not a cell, so it gets white instead of the cell grey.
         strRGB(0) = "255,255,255"
@@ -126,10 +127,13 @@ Public Class FormB01
 
         _Get = New System.Net.WebClient()
 
-        ' DownloadFileAsync returns at once, so the download runs while the pointer is still
-        ' moving. The drop handler later loads whatever pic.png holds at that moment. Every
-        ' DragEnter starts another download to the same file.
-        _Get.DownloadFileAsync(Uri, strFilePic)
+        ' DownloadFile returns only once pic.png is complete, so the drop handler never loads a
+        ' file that is still being written. Every DragEnter downloads to the same file again.
+        ' A failed download is not reported here.
+        Try
+            _Get.DownloadFile(Uri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
 
         _Get.Dispose()
 
@@ -204,8 +208,8 @@ Public Class FormB01
 
     ''' <summary>
     ''' Order matters here. The title box is cleared before Start saves it as the title files.
-    ''' ImageDelete runs after Start, so its "224,224,224" strings replace the 210 values Start
-    ''' wrote, while the backing boxes keep showing 210 on screen. Printing follows strRGB.
+    ''' ImageDelete runs after Start and writes the same "210,210,210" strings Start wrote, so
+    ''' printing, which follows strRGB, matches the 210 grey of the backing boxes on screen.
     ''' </summary>
     Private Sub FormB01_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -586,9 +590,9 @@ L0:
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox3
-            ' Cells 3 to 9 switch to AutoSize while a drop is handled. The line after L0 sets Zoom
-            ' again on every path, errors included.
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            ' Cells 3 to 9 stay in Zoom while a drop is handled, so they keep their layout size.
+            ' The line after L0 sets Zoom again on every path, errors included.
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 Call SChangeImage(PictureBox3, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -698,7 +702,7 @@ L0:
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox4
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 Call SChangeImage(PictureBox4, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -811,7 +815,7 @@ L0:
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox5
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 Call SChangeImage(PictureBox5, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -923,7 +927,7 @@ L0:
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox6
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 Call SChangeImage(PictureBox6, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1034,7 +1038,7 @@ L0:
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox7
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 Call SChangeImage(PictureBox7, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1446,6 +1450,7 @@ L0:
             Dim sbrOffColor02 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor02, (X01 - 10), (Y1 - 10), pw, ph)
+            sbrOffColor02.Dispose()
         End If
 
         n(1) = strRGB(2).IndexOf(",")
@@ -1465,6 +1470,7 @@ L0:
             Dim sbrOffColor02 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor02, (X1 - 10), (Y1 - 10), pw, ph)
+            sbrOffColor02.Dispose()
         End If
 
         n(1) = strRGB(3).IndexOf(",")
@@ -1484,6 +1490,7 @@ L0:
             Dim sbrOffColor03 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor03, (X2 - 10), (Y1 - 10), pw, ph)
+            sbrOffColor03.Dispose()
         End If
 
         n(1) = strRGB(4).IndexOf(",")
@@ -1503,6 +1510,7 @@ L0:
             Dim sbrOffColor04 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor04, (X01 - 10), (Y2 - 10), pw, ph)
+            sbrOffColor04.Dispose()
         End If
 
         n(1) = strRGB(5).IndexOf(",")
@@ -1522,6 +1530,7 @@ L0:
             Dim sbrOffColor05 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor05, (X1 - 10), (Y2 - 10), pw, ph)
+            sbrOffColor05.Dispose()
         End If
 
         n(1) = strRGB(6).IndexOf(",")
@@ -1541,6 +1550,7 @@ L0:
             Dim sbrOffColor06 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor06, (X2 - 10), (Y2 - 10), pw, ph)
+            sbrOffColor06.Dispose()
         End If
 
         img07 = PictureBox7.Image
@@ -1561,6 +1571,7 @@ L0:
             Dim sbrOffColor07 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor07, (X01 - 10), (Y0) - 10, pw, ph)
+            sbrOffColor07.Dispose()
         End If
 
         n(1) = strRGB(8).IndexOf(",")
@@ -1580,6 +1591,7 @@ L0:
             Dim sbrOffColor08 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor08, (X1 - 10), (Y0) - 10, pw, ph)
+            sbrOffColor08.Dispose()
         End If
 
         n(1) = strRGB(9).IndexOf(",")
@@ -1599,11 +1611,22 @@ L0:
             Dim sbrOffColor09 As New SolidBrush(Color.FromArgb(255, 255, 255))
 
             e.Graphics.FillRectangle(sbrOffColor09, (X2 - 10), Y0 - 10, pw, ph)
+            sbrOffColor09.Dispose()
         End If
 
         ' Disposing the title releases TextTitle.png, which Image.FromFile kept open while
         ' drawing.
         imgb0.Dispose()
+        sbrOffColor.Dispose()
+        sbrOffColor01.Dispose()
+        p02.Dispose()
+        p03.Dispose()
+        p04.Dispose()
+        p05.Dispose()
+        p06.Dispose()
+        p07.Dispose()
+        p08.Dispose()
+        p09.Dispose()
 
         ' The credit sits at 1100 down, below the third row, whose backings end at 850 − 10 + 228
         ' = 1068.
@@ -1631,7 +1654,7 @@ L0:
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox8
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 Call SChangeImage(PictureBox8, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1744,7 +1767,7 @@ L0:
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox9
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 Call SChangeImage(PictureBox9, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()

@@ -76,6 +76,16 @@ Public Class BoardTests
         Assert.AreEqual("5,128,255", board.strRGB(1))
     End Sub
 
+    ' Job 14: around a picture, a frame whose colour was never chosen prints in the grey that the
+    ' screen shows.
+    <Test>
+    Public Sub UnchosenFramePrintsInTheGreyShown()
+        OpenBoard("B01")
+        Dim board = Forms.FormB01
+        DropFromCatalogue(board.PictureBox1, "c00002.png", Staged)
+        Assert.Greater(Count(PrintedPage(board), board.PictureBox11.BackColor), 100)
+    End Sub
+
     ' Job 15 and the one data folder: the title written in the layout's title editor (FormBc01
     ' for B01 to B04 and B10, FormBc02 for the rest) is what Save copies and PrintPage draws.
     <TestCase("B01")> <TestCase("B04")> <TestCase("B05")> <TestCase("B08")> <TestCase("B10")>
