@@ -21,7 +21,9 @@ Public Class FormB02
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As System.IO.FileStream = _
            New System.IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -59,7 +61,7 @@ Public Class FormB02
         ' Load calls this after Start, so these values replace the ones Start sets.
         For i As Integer = 0 To 9
             ImageFileName(i) = ""
-            strRGB(i) = "224,224,224"
+            strRGB(i) = "210,210,210"
         Next
         strRGB(0) = "255,255,255"
 
@@ -70,8 +72,8 @@ Public Class FormB02
     End Sub
     ''' <summary>
     ''' Every slot's DragEnter calls this. The clipboard text is appended to a fixed base address as
-    ''' the file name, and the file is downloaded into pic.png in the temporary folder without
-    ''' waiting.
+    ''' the file name, and the file is downloaded into pic.png in the temporary folder before this
+    ''' returns.
     ''' </summary>
     Public Sub GetimgFileName()
         intDrag = 1
@@ -81,7 +83,10 @@ Public Class FormB02
         Dim web As WebClient = Nothing
         Dim targetUri As Uri = New Uri(wvFaleName)
         web = New WebClient()
-        web.DownloadFileAsync(targetUri, strFilePic)
+        Try
+            web.DownloadFile(targetUri, strFilePic)
+        Catch ex As WebException
+        End Try
         web.Dispose()
 
     End Sub
@@ -340,7 +345,7 @@ Public Class FormB02
         filePath = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
 
         With PictureBox4
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox4, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -444,7 +449,7 @@ Public Class FormB02
         filePath = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
 
         With PictureBox7
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox7, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -548,7 +553,7 @@ Public Class FormB02
         filePath = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
 
         With PictureBox8
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox8, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -652,7 +657,7 @@ Public Class FormB02
 
         filePath = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox9
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox9, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -819,6 +824,7 @@ Public Class FormB02
         ' The page background comes from strRGB(0) and is filled first, so everything else draws
         ' over it.
         e.Graphics.FillRectangle(myBrush, 0, 0, 1500, 2150)
+        myBrush.Dispose()
 
         ' This reads the file Start writes. It is disposed near the end of this method, so the
         ' file is not held after printing.
@@ -837,6 +843,7 @@ Public Class FormB02
 
         myBrush1 = New System.Drawing.SolidBrush(Color.FromArgb(dengen1, dengen2, dengen3))
         e.Graphics.FillRectangle(myBrush1, fromX1 - 10, fromY1 - 10, fromX, fromY)
+        myBrush1.Dispose()
 
 
         '写真1枚目
@@ -848,6 +855,7 @@ Public Class FormB02
             ' does not print.
             Dim myBrush3 = New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush3, fromX1 - 10, fromY1 - 10, fromX, fromY)
+            myBrush3.Dispose()
         End If
 
         dengen(1) = strRGB(2).IndexOf(",")
@@ -861,6 +869,7 @@ Public Class FormB02
         myBrush = New System.Drawing.SolidBrush(Color.FromArgb(dengen1, dengen2, dengen3))
         ' strRGB(2) is the centre frame colour; PrintPage never reads strRGB(3).
         e.Graphics.FillRectangle(myBrush, fromX2 - 10, fromY1 - 10, fromX * 2 + 22, fromXY)
+        myBrush.Dispose()
 
         ' The centre picture is PictureBox2's designer BackgroundImage, not a dropped image.
         Dim vImg2 As Drawing.Image = PictureBox2.BackgroundImage
@@ -880,6 +889,7 @@ Public Class FormB02
 
         myBrush2 = New System.Drawing.SolidBrush(Color.FromArgb(dengen1, dengen2, dengen3))
         e.Graphics.FillRectangle(myBrush2, fromX1 - 10, fromY2 - 10, fromX, fromY)
+        myBrush2.Dispose()
 
         '写真4枚目
         Dim vImg4 As Drawing.Image = PictureBox4.Image
@@ -888,6 +898,7 @@ Public Class FormB02
         Else
             Dim myBrush6 = New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush6, fromX1 - 10, fromY2 - 10, fromX, fromY)
+            myBrush6.Dispose()
         End If
 
 
@@ -900,6 +911,7 @@ Public Class FormB02
 
         myBrush8 = New System.Drawing.SolidBrush(Color.FromArgb(dengen1, dengen2, dengen3))
         e.Graphics.FillRectangle(myBrush8, fromX1 - 10, fromY3 - 10, fromX, fromY)
+        myBrush8.Dispose()
 
         '写真7枚目
         Dim vImg7 As Drawing.Image = PictureBox7.Image
@@ -908,6 +920,7 @@ Public Class FormB02
         Else
             Dim myBrush3 = New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush3, fromX1 - 10, fromY3 - 10, fromX, fromY)
+            myBrush3.Dispose()
         End If
 
 
@@ -924,12 +937,14 @@ Public Class FormB02
         myBrush9 = New System.Drawing.SolidBrush(Color.FromArgb(dengen1, dengen2, dengen3))
         ' Slot 8 is row 3, column 2, under the centre picture; slot 9 is row 3, column 3.
         e.Graphics.FillRectangle(myBrush9, fromX2 - 10, fromY3 - 10, fromX, fromY)
+        myBrush9.Dispose()
 
         If vImg8 IsNot Nothing Then
             e.Graphics.DrawImage(vImg8, fromX2 - 5, fromY3 - 5, drawWidth, drawHeight)
         Else
             Dim myBrush3 = New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush3, fromX2 - 10, fromY3 - 10, fromX, fromY)
+            myBrush3.Dispose()
         End If
 
 
@@ -946,12 +961,14 @@ Public Class FormB02
 
         myBrush = New System.Drawing.SolidBrush(Color.FromArgb(dengen1, dengen2, dengen3))
         e.Graphics.FillRectangle(myBrush, fromX3 - 10, fromY3 - 10, fromX, fromY)
+        myBrush.Dispose()
 
         If vImg9 IsNot Nothing Then
             e.Graphics.DrawImage(vImg9, fromX3 - 5, fromY3 - 5, drawWidth, drawHeight)
         Else
             Dim myBrush3 = New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush3, fromX3 - 10, fromY3 - 10, fromX, fromY)
+            myBrush3.Dispose()
         End If
 
         vImg1.Dispose()
