@@ -35,12 +35,14 @@ Public Class FormB07
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
         Dim img As Image = Image.FromStream(fs)
+        Dim copy As Image = New Bitmap(img)
+        img.Dispose()
         fs.Close()
-        Return img
+        Return copy
     End Function
     ''' <summary>
     ''' Resets the board. It disposes the images of slots 1 to 11, clears the file names, and sets
-    ''' every colour string to 224,224,224, the designer's frame grey. The loop covers index 12 as
+    ''' every colour string to 210,210,210, the frame grey Start paints. The loop covers index 12 as
     ''' well; index 13 is not touched. intDrag = 1 makes the next outside drop a web drop.
     ''' </summary>
     Public Sub ImageDelete()
@@ -90,7 +92,7 @@ Public Class FormB07
         End If
         For i = 0 To 12
             ImageFileName(i) = ""
-            strRGB(i) = "224,224,224"
+            strRGB(i) = "210,210,210"
         Next
         ' Index 0 is the page background in PrintPage, so it is set to white after the loop.
         strRGB(0) = "255,255,255"
@@ -112,9 +114,12 @@ Public Class FormB07
         Dim uri As New Uri(wvFaleName)
 
         WC = New WebClient()
-        ' DownloadFileAsync returns before the file is written. DragDrop reads pic.png later, when
+        ' DownloadFile returns after the file is written. DragDrop reads pic.png later, when
         ' the user releases the mouse.
-        WC.DownloadFileAsync(uri, strFilePic)
+        Try
+            WC.DownloadFile(uri, strFilePic)
+        Catch ex As WebException
+        End Try
         WC.Dispose()
     End Sub
     ''' <summary>
@@ -255,7 +260,7 @@ Public Class FormB07
         FormBc02.RichTextBox1.Text = ""
         FormBc02.RichTextBox1.Text = Nothing
 
-        ' ImageDelete runs after Start. Its strRGB values, index 0 white and frames 224,224,224,
+        ' ImageDelete runs after Start. Its strRGB values, index 0 white and frames 210,210,210,
         ' are the ones printed until a colour is picked.
         Start()
         ImageDelete()
@@ -320,6 +325,7 @@ Public Class FormB07
         ' 1500 by 2150 units is larger than A4 and Letter, so the whole printable page gets the
         ' background colour.
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=0, Y:=0, Width:=1500, Height:=2150)
+        ColorBrush.Dispose()
 
         ' Image.FromFile keeps TextTitle.png open until FC1.Dispose after the last slot is drawn.
         Dim FC1 = Image.FromFile("c:\weldatec-mimenix\cbpic\b07\TextTitle.png")
@@ -337,11 +343,12 @@ Public Class FormB07
         ' The frame colour is painted first, so the pictogram drawn 6 units inside it leaves a
         ' coloured border.
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column1 - 10, Y:=Row1 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
 
         Dim Ime As Image = PictureBox1.Image
         ' An empty slot is painted white over its whole frame, so no frame colour shows for it.
         If Ime Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column1 - 10, Y:=Row1 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime, Column1 - 4, Row1 + 186, WidthR, HeightR)
@@ -355,9 +362,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(2), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column2 - 10, Y:=Row1 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime2 As Image = PictureBox2.Image
         If Ime2 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column2 - 10, Y:=Row1 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime2, Column2 - 4, Row1 + 186, WidthR, HeightR)
@@ -371,9 +379,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(3), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column3 - 10, Y:=Row1 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime3 As Image = PictureBox3.Image
         If Ime3 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column3 - 10, Y:=Row1 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime3, Column3 - 4, Row1 + 186, WidthR, HeightR)
@@ -387,9 +396,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(4), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column1 - 10, Y:=Row2 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime4 As Image = PictureBox4.Image
         If Ime4 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column1 - 10, Y:=Row2 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime4, Column1 - 4, Row2 + 186, WidthR, HeightR)
@@ -403,9 +413,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(5), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column2 - 10, Y:=Row2 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime5 As Image = PictureBox5.Image
         If Ime5 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column2 - 10, Y:=Row2 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime5, Column2 - 4, Row2 + 186, WidthR, HeightR)
@@ -419,9 +430,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(6), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column3 - 10, Y:=Row2 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime6 As Image = PictureBox6.Image
         If Ime6 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column3 - 10, Y:=Row2 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime6, Column3 - 4, Row2 + 186, WidthR, HeightR)
@@ -435,9 +447,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(7), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column1 - 10, Y:=Row3 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime7 As Image = PictureBox7.Image
         If Ime7 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column1 - 10, Y:=Row3 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime7, Column1 - 4, Row3 + 186, WidthR, HeightR)
@@ -451,9 +464,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(8), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column2 - 10, Y:=Row3 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime8 As Image = PictureBox8.Image
         If Ime8 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column2 - 10, Y:=Row3 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime8, Column2 - 4, Row3 + 186, WidthR, HeightR)
@@ -467,9 +481,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(9), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column3 - 10, Y:=Row3 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime9 As Image = PictureBox9.Image
         If Ime9 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column3 - 10, Y:=Row3 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime9, Column3 - 4, Row3 + 186, WidthR, HeightR)
@@ -483,9 +498,10 @@ Public Class FormB07
         ColorF2 = Mid(strRGB(10), RGB(2) + 2, (RGBLen - RGB(2) - 1))
         ColorBrush = New SolidBrush(Color.FromArgb(ColorF0, ColorF1, ColorF2))
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column1 - 10, Y:=Row4 + 180, Width:=yj, Height:=im)
+        ColorBrush.Dispose()
         Dim Ime10 As Image = PictureBox10.Image
         If Ime10 Is Nothing Then
-            Dim ColorBrush4 As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
+            Dim ColorBrush4 As Brush = Brushes.White
             e.Graphics.FillRectangle(Brush:=ColorBrush4, X:=Column1 - 10, Y:=Row4 + 180, Width:=yj, Height:=im)
         Else
             e.Graphics.DrawImage(Ime10, Column1 - 4, Row4 + 186, WidthR, HeightR)
@@ -501,6 +517,7 @@ Public Class FormB07
         ' The wide frame is 453 units: starting at 294 it ends at 747, the right edge of the third
         ' column.
         e.Graphics.FillRectangle(Brush:=ColorBrush, X:=Column2 - 10, Y:=Row4 + 180, Width:=381 + 72, Height:=im)
+        ColorBrush.Dispose()
         ' This slot prints the BackgroundImage set in the designer, not Image. When it is absent
         ' the frame colour shows with no white fill.
         Dim Ime11 As Image = PictureBox11.BackgroundImage
@@ -764,7 +781,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox3
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox3, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
@@ -857,7 +874,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox4
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox4, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
@@ -947,7 +964,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox5
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox5, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
@@ -1037,7 +1054,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox6
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox6, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
@@ -1126,7 +1143,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox7
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox7, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
@@ -1215,7 +1232,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox8
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox8, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
@@ -1306,7 +1323,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox9
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox9, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
@@ -1395,7 +1412,7 @@ L0:
         On Error GoTo L0
         Dim img() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox10
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox10, CType(e.Data.GetData(DataFormats.Bitmap), Image))
                 CheckPic()
