@@ -34,7 +34,9 @@ Partial Public Class FormB08
         Dim fs As New System.IO.FileStream(filename, _
                                            System.IO.FileMode.Open, _
                                            System.IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
 
         Return img
@@ -89,7 +91,7 @@ Partial Public Class FormB08
         ' name, which CheckPic and the drop handlers treat as having no file.
         For j As Integer = 0 To 13 - 1
             ImageFileName(j) = ""
-            strRGB(j) = "224,224,224"
+            strRGB(j) = "210,210,210"
         Next
         ' Index 0 is the page background that PrintPage fills first.
         strRGB(0) = "255,255,255"
@@ -113,9 +115,12 @@ Partial Public Class FormB08
         Dim uri = New Uri(wvFaleName)
         'ファイルをダウンロードし、ローカルに保存する
         web_Client = New System.Net.WebClient()
-        ' DownloadFileAsync returns at once. The drop handlers later read whatever pic.png holds
-        ' in the temporary folder at drop time.
-        web_Client.DownloadFileAsync(uri, strFilePic)
+        ' DownloadFile returns once pic.png is fully written in the temporary folder, so the
+        ' drop handlers read the picture just downloaded.
+        Try
+            web_Client.DownloadFile(uri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         web_Client.Dispose()
 
     End Sub
@@ -277,9 +282,9 @@ Partial Public Class FormB08
         FormBc02.RichTextBox1.Text = ""
         FormBc02.RichTextBox1.Text = Nothing  'これがあるとき日本語変換で開始可能　データを消したい時
         Me.Start()     'スタートルーチン
-        ' ImageDelete runs after Start, so its colour defaults, 224 grey cells and a white page,
-        ' replace the values Start wrote into strRGB. The on-screen swatches keep the 210 grey
-        ' that Start gave them.
+        ' ImageDelete runs after Start, so its colour defaults, 210 grey cells and a white page,
+        ' replace the values Start wrote into strRGB. The on-screen swatches show the same 210
+        ' grey that Start gave them.
         Me.ImageDelete()  'image消去
 
     End Sub
@@ -360,6 +365,7 @@ Partial Public Class FormB08
             ' This white rectangle has the same size as the coloured frame, so an empty cell
             ' prints white whatever colour was chosen for it.
             e.Graphics.FillRectangle(myBrush, x1 - 10, y1 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
 
@@ -378,6 +384,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x2 - 10, y1 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
         intRGB(1) = strRGB(3).IndexOf(",")
@@ -395,6 +402,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x3 - 10, y1 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
         intRGB(1) = strRGB(4).IndexOf(",")
@@ -412,6 +420,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x1 - 10, y2 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
         intRGB(1) = strRGB(5).IndexOf(",")
@@ -429,6 +438,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x2 - 10, y2 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
         intRGB(1) = strRGB(6).IndexOf(",")
@@ -446,6 +456,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x3 - 10, y2 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
 
@@ -464,6 +475,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x1 - 10, y3 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
         intRGB(1) = strRGB(8).IndexOf(",")
@@ -481,6 +493,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x2 - 10, y3 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
 
@@ -499,6 +512,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x3 - 10, y3 + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
 
@@ -517,6 +531,7 @@ Partial Public Class FormB08
         Else
             Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255)) '背景色
             e.Graphics.FillRectangle(myBrush, x1 - 10, dy + 180, ImgWidth1, ImgHeigth1)
+            myBrush.Dispose()
         End If
 
 
@@ -542,6 +557,9 @@ Partial Public Class FormB08
         ' The title image is loaded with FromFile, which locks TextTitle.png. Disposing it at the
         ' end of each page frees the file for the next save.
         imageTitle.Dispose()
+        myBrush1.Dispose() : myBrush2.Dispose() : myBrush3.Dispose() : myBrush4.Dispose()
+        myBrush5.Dispose() : myBrush6.Dispose() : myBrush7.Dispose() : myBrush8.Dispose()
+        myBrush9.Dispose() : myBrush10.Dispose() : myBrush11.Dispose() : myBrush12.Dispose()
 
         ' The credit line sits at 1100, below the last row, which ends at 875 + 206 = 1081.
         e.Graphics.DrawString(Form2.credit, Form2.fnt, Brushes.Black, 395 + dx, 1100)
@@ -806,14 +824,14 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Same as the cell 1 drop, for cell 3. SizeMode is AutoSize while the drop is handled, and L0
-    ''' sets Zoom back.
+    ''' Same as the cell 1 drop, for cell 3. SizeMode is Zoom while the drop is handled, and L0
+    ''' sets Zoom again.
     ''' </summary>
     Private Sub PictureBox3_DragDrop(sender As Object, e As DragEventArgs) Handles PictureBox3.DragDrop
         On Error GoTo L0
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox3
-            PictureBox3.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox3.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox3, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
@@ -902,7 +920,7 @@ L0:
         On Error GoTo L0
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox4
-            PictureBox4.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox4.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox4, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
@@ -989,7 +1007,7 @@ L0:
         On Error GoTo L0
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox5
-            PictureBox5.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox5.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox5, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
@@ -1076,7 +1094,7 @@ L0:
         On Error GoTo L0
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox6
-            PictureBox6.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox6.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox6, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
@@ -1164,7 +1182,7 @@ L0:
         On Error GoTo L0
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox7
-            PictureBox7.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox7.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox7, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
@@ -1252,7 +1270,7 @@ L0:
         On Error GoTo L0
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox8
-            PictureBox8.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox8.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox8, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
@@ -1340,7 +1358,7 @@ L0:
         On Error GoTo L0
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox9
-            PictureBox9.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox9.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox9, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
@@ -1429,7 +1447,7 @@ L0:
 
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox10
-            PictureBox10.SizeMode = PictureBoxSizeMode.AutoSize
+            PictureBox10.SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox10, e.Data.GetData(DataFormats.Bitmap))
                 Me.CheckPic()
