@@ -31,7 +31,7 @@ Public Class FormB10
     Dim MouseIsDown As Boolean = False
     ''' <summary>
     ''' Set to 1 by GetimgFileName and ImageDelete, and to 0 once an outside drop has loaded
-    ''' pic.png. A drop loads the file only while this is 1.
+    ''' pic.png or when GetimgFileName cannot download it. A drop loads the file only while this is 1.
     ''' </summary>
     Dim intDrag As Integer
     Dim strFilePic As String
@@ -55,7 +55,9 @@ Public Class FormB10
     ''' </summary>
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -106,7 +108,7 @@ Public Class FormB10
         Dim ix As Integer = 0
         Do Until ix = 10
             ImageFileName(ix) = ""
-            strRGB(ix) = "224,224,224"
+            strRGB(ix) = "210,210,210"
             ix += 1
         Loop
         ' Index 0 is the page colour, so it is reset to white rather than to the cell grey.
@@ -118,8 +120,8 @@ Public Class FormB10
 
     ''' <summary>
     ''' Starts downloading the picture named by the clipboard text into pic.png under strPath0,
-    ''' which Start must have set. The download is not awaited, so the drop handlers that read
-    ''' pic.png rely on it having finished by the time the mouse is released. This runs from every
+    ''' which Start must have set. The download finishes before this returns; if it fails, intDrag
+    ''' is set to 0 so that no drop loads pic.png. This runs from every
     ''' DragEnter, including moves between cells.
     ''' </summary>
     Public Sub GetimgFileName()
@@ -139,7 +141,11 @@ Public Class FormB10
 
         wcx = New WebClient()
 
-        wcx.DownloadFileAsync(uriSrcx, strFilePic)
+        Try
+            wcx.DownloadFile(uriSrcx, strFilePic)
+        Catch ex As WebException
+            intDrag = 0
+        End Try
 
         wcx.Dispose()
 
@@ -165,9 +171,9 @@ Public Class FormB10
         PictureBox8.AllowDrop = True
         PictureBox9.AllowDrop = True
 
-        ' Load calls ImageDelete right after this, which resets every strRGB entry to 224 grey and
-        ' index 0 to white. Those are the values printing starts from, while the frames keep the
-        ' 210 grey set below until a colour is picked.
+        ' Load calls ImageDelete right after this, which resets every strRGB entry to 210 grey and
+        ' index 0 to white. Those are the values printing starts from, the same 210 grey the
+        ' frames get below until a colour is picked.
         strRGB(0) = 250 & "," & 250 & "," & 250
         strRGB(1) = 210 & "," & 210 & "," & 210
         strRGB(2) = 210 & "," & 210 & "," & 210
@@ -273,6 +279,20 @@ Public Class FormB10
     End Sub
 
     ''' <summary>
+    ''' Disposes img once a drag has ended if no cell holds it, as when it was dropped outside the
+    ''' grid.
+    ''' </summary>
+    Private Sub DisposeIfDetached(ByVal img As Image)
+        If img Is Nothing Then Exit Sub
+        If img Is PictureBox1.Image OrElse img Is PictureBox2.Image OrElse img Is PictureBox3.Image OrElse _
+            img Is PictureBox4.Image OrElse img Is PictureBox5.Image OrElse img Is PictureBox6.Image OrElse _
+            img Is PictureBox7.Image OrElse img Is PictureBox8.Image OrElse img Is PictureBox9.Image Then
+            Exit Sub
+        End If
+        img.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Puts newImage in the box before disposing the old one, so the box never holds a disposed
     ''' image. newImage may be Nothing, which just empties the box. An image already in a target
     ''' cell is disposed when another picture is dropped on it.
@@ -369,8 +389,9 @@ Public Class FormB10
     End Sub
 
     ''' <summary>
-    ''' GetimgFileName sets intDrag to 1 before the checks below. An outside drag is therefore
-    ''' accepted with Copy whatever its format, while a move needs Bitmap data.
+    ''' GetimgFileName sets intDrag to 1 before the checks below, or to 0 when the download fails.
+    ''' An outside drag is therefore accepted with Copy whatever its format unless the download
+    ''' failed and it carries no files, while a move needs Bitmap data.
     ''' </summary>
     Private Sub PictureBox1_DragEnter(sender As Object, e As DragEventArgs) Handles PictureBox1.DragEnter
 
@@ -423,11 +444,13 @@ Public Class FormB10
 
         If MouseIsDown Then
             ' DoDragDrop returns only when the drag ends, after the target's DragDrop has run.
-            PictureBox1.DoDragDrop(PictureBox1.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox1.Image
+            PictureBox1.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
 
             ' Runs after the drop so that no name is left in the slot of the cell the picture has
             ' left, including when the drop landed outside every cell.
             CheckPic()
+            DisposeIfDetached(imgDrag)
 
         End If
 
@@ -480,8 +503,10 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox2.DoDragDrop(PictureBox2.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox2.Image
+            PictureBox2.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False
@@ -612,9 +637,11 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox3.DoDragDrop(PictureBox3.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox3.Image
+            PictureBox3.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
 
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False
@@ -630,7 +657,7 @@ Public Class FormB10
         Dim sTempFileArr As String() = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox3
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
 
             If intMove = 1 Then
 
@@ -746,8 +773,10 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox4.DoDragDrop(PictureBox4.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox4.Image
+            PictureBox4.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False
@@ -763,7 +792,7 @@ Public Class FormB10
         Dim sTempFileArr As String() = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox4
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
 
             If intMove = 1 Then
 
@@ -878,8 +907,10 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox5.DoDragDrop(PictureBox5.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox5.Image
+            PictureBox5.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False
@@ -895,7 +926,7 @@ Public Class FormB10
         Dim sTempFileArr As String() = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox5
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
 
             If intMove = 1 Then
 
@@ -1009,8 +1040,10 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox6.DoDragDrop(PictureBox6.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox6.Image
+            PictureBox6.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False
@@ -1026,7 +1059,7 @@ Public Class FormB10
 
         With PictureBox6
 
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
 
             If intMove = 1 Then
 
@@ -1142,8 +1175,10 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox7.DoDragDrop(PictureBox7.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox7.Image
+            PictureBox7.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False
@@ -1158,7 +1193,7 @@ Public Class FormB10
         Dim sTempFileArr As String() = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox7
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
 
             If intMove = 1 Then
 
@@ -1566,6 +1601,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX1 - 10, newY1 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(2).IndexOf(",")
@@ -1586,6 +1622,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX2 - 10, newY1 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(3).IndexOf(",")
@@ -1606,6 +1643,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX3 - 10, newY1 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(4).IndexOf(",")
@@ -1627,6 +1665,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX1 - 10, newY2 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(5).IndexOf(",")
@@ -1647,6 +1686,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX2 - 10, newY2 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(6).IndexOf(",")
@@ -1667,6 +1707,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX3 - 10, newY2 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(7).IndexOf(",")
@@ -1687,6 +1728,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX1 - 10, newY3 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(8).IndexOf(",")
@@ -1707,6 +1749,7 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX2 - 10, newY3 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
         strWk(1) = strRGB(9).IndexOf(",")
@@ -1727,10 +1770,21 @@ Public Class FormB10
         Else
             Dim fillcolor3 As New SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(fillcolor3, newX3 - 10, newY3 - 10, BorderWidth, BorderHeight)
+            fillcolor3.Dispose()
         End If
 
 
         imgTextTitle.Dispose()
+        fillcolor1.Dispose()
+        fillcolor2.Dispose()
+        fillcolor4.Dispose()
+        fillcolor5.Dispose()
+        fillcolor6.Dispose()
+        fillcolor7.Dispose()
+        fillcolor8.Dispose()
+        fillcolor9.Dispose()
+        fillcolor10.Dispose()
+        fillcolor11.Dispose()
 
         ' Drawn at y 1100, below the title, which ends at 1050.
         e.Graphics.DrawString(Form2.credit, Form2.fnt, Brushes.Black, 400 + marginModify, 1100)
@@ -1757,7 +1811,7 @@ Public Class FormB10
 
 
         With PictureBox8
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
 
             If intMove = 1 Then
 
@@ -1868,8 +1922,10 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox8.DoDragDrop(PictureBox8.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox8.Image
+            PictureBox8.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False
@@ -1888,7 +1944,7 @@ Public Class FormB10
 
         With PictureBox9
 
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
 
             If intMove = 1 Then
 
@@ -2000,8 +2056,10 @@ Public Class FormB10
         End If
 
         If MouseIsDown Then
-            PictureBox9.DoDragDrop(PictureBox9.Image, DragDropEffects.Copy Or DragDropEffects.Move)
+            Dim imgDrag As Image = PictureBox9.Image
+            PictureBox9.DoDragDrop(imgDrag, DragDropEffects.Copy Or DragDropEffects.Move)
             CheckPic()
+            DisposeIfDetached(imgDrag)
         End If
 
         MouseIsDown = False

@@ -56,6 +56,17 @@ Public Class BoardTests
         Assert.AreEqual("", board.ImageFileName(12))
     End Sub
 
+    ' Job 13, B10: a picture dropped into a cell leaves the cell at its size.
+    <Test>
+    Public Sub DroppedPictureLeavesTheCellAtItsSize()
+        OpenBoard("B10")
+        Dim board = Forms.FormB10
+        Dim size As Size = board.PictureBox3.Size
+        DropFromCatalogue(board.PictureBox3, "c00001.png", Staged)
+        Pump()
+        Assert.AreEqual(size, board.PictureBox3.Size)
+    End Sub
+
     ' Job 14: a frame box takes the chosen colour, kept as "R,G,B" and printed behind the
     ' picture; one, two and three digit parts all come through PrintPage's parsing.
     <Test>
