@@ -44,13 +44,15 @@ Public Class FormB11
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim strm As New System.IO.FileStream(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
-        Dim img As Image = Image.FromStream(strm)
+        Dim src As Image = Image.FromStream(strm)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         strm.Close()
         Return img
     End Function
     ''' <summary>
     ''' Empties the board. It disposes every cell picture, clears all names, sets every frame entry
-    ''' to "224,224,224" and the page to white, and arms a catalogue drop. Frame colours on screen
+    ''' to "210,210,210" and the page to white, and arms a catalogue drop. Frame colours on screen
     ''' are not touched.
     ''' </summary>
     Sub ImageDelete()
@@ -107,7 +109,7 @@ Public Class FormB11
         ' Covers indices 0 to 12; index 13 of both arrays is left as it is.
         Do Until intLoop = 13
             ImageFileName(intLoop) = ""
-            strRGB(intLoop) = "224,224,224"
+            strRGB(intLoop) = "210,210,210"
             intLoop = intLoop + 1
         Loop
         ' Set after the loop because the loop also set index 0 to the frame grey.
@@ -118,7 +120,7 @@ Public Class FormB11
     End Sub
     ''' <summary>
     ''' Builds the download address from the clipboard text, which must hold the catalogue file
-    ''' name. It then starts fetching that file into pic.png in the temporary folder.
+    ''' name. It then fetches that file into pic.png in the temporary folder.
     ''' </summary>
     Sub GetimgFileName()
         intDrag = 1
@@ -130,9 +132,12 @@ Public Class FormB11
         ' DragEnter, the caller, does not catch it.
         Dim u As New Uri(wvFaleName)
         Downloader = New System.Net.WebClient()
-        ' Returns before the download finishes. pic.png is only read later, by the drop handler of
-        ' the cell the picture lands on.
-        Downloader.DownloadFileAsync(u, strFilePic)
+        ' Returns once the download has finished. pic.png is read later, by the drop handler of
+        ' the cell the picture lands on. A failed download is ignored here.
+        Try
+            Downloader.DownloadFile(u, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         Downloader.Dispose()
     End Sub
     ''' <summary>
@@ -158,8 +163,8 @@ Public Class FormB11
         PictureBox10.AllowDrop = True
         PictureBox11.AllowDrop = True
         PictureBox12.AllowDrop = True
-        ' Load runs ImageDelete after Start, which replaces these values with 224 for the frames
-        ' and 255 for the page.
+        ' Load runs ImageDelete after Start, which replaces these values with the same 210 for the
+        ' frames and 255 for the page.
         strRGB(0) = 250 & "," & 250 & "," & 250
         strRGB(1) = 210 & "," & 210 & "," & 210
         strRGB(2) = 210 & "," & 210 & "," & 210
@@ -358,6 +363,7 @@ Public Class FormB11
         ' Covers 1500 by 2150, more than the grid, title and credit use, which reach down to y
         ' 1100 plus the credit's height.
         e.Graphics.FillRectangle(selectionBrush, 0, 0, 1500, 2150)
+        selectionBrush.Dispose()
         Dim imgText0 As Image
         ' FromFile locks TextTitle.png until imgText0.Dispose below. Start copies over that file,
         ' so the lock must be released before Start runs again.
@@ -378,6 +384,7 @@ Public Class FormB11
         intB0 = Mid(strRGB(1), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltSerihu - 10, fltextHA + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img1 = PictureBox1.Image
 
         If Not img1 Is Nothing Then
@@ -387,6 +394,7 @@ Public Class FormB11
             ' Covers exactly the frame rectangle, so an empty cell prints as a plain white square
             ' with no coloured frame.
             e.Graphics.FillRectangle(selectionBrush0, fltSerihu - 10, fltextHA + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 2, middle column, top row.
         intPick(1) = strRGB(2).IndexOf(",")
@@ -397,12 +405,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(2), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS2 - 10, fltextHA + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img2 = PictureBox2.Image
         If Not img2 Is Nothing Then
             e.Graphics.DrawImage(img2, fltextWS2 - 4, fltextHA + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS2 - 10, fltextHA + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 3, right column, top row.
         intPick(1) = strRGB(3).IndexOf(",")
@@ -413,12 +423,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(3), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS1 - 10, fltextHA + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img3 = PictureBox3.Image
         If Not img3 Is Nothing Then
             e.Graphics.DrawImage(img3, fltextWS1 - 4, fltextHA + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS1 - 10, fltextHA + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 4, left column, second row, whose top comes from fltextHA2.
         intPick(1) = strRGB(4).IndexOf(",")
@@ -429,12 +441,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(4), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltSerihu - 10, fltextHA2 + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img4 = PictureBox4.Image
         If Not img4 Is Nothing Then
             e.Graphics.DrawImage(img4, fltSerihu - 4, fltextHA2 + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltSerihu - 10, fltextHA2 + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
 
         ' Cell 5, middle column, second row.
@@ -446,12 +460,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(5), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS2 - 10, fltextHA2 + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img5 = PictureBox5.Image
         If Not img5 Is Nothing Then
             e.Graphics.DrawImage(img5, fltextWS2 - 4, fltextHA2 + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS2 - 10, fltextHA2 + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 6, right column, second row.
         intPick(1) = strRGB(6).IndexOf(",")
@@ -462,12 +478,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(6), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS1 - 10, fltextHA2 + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img6 = PictureBox6.Image
         If Not img6 Is Nothing Then
             e.Graphics.DrawImage(img6, fltextWS1 - 4, fltextHA2 + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS1 - 10, fltextHA2 + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 7, left column, third row, whose top comes from fltextWS.
         intPick(1) = strRGB(7).IndexOf(",")
@@ -478,12 +496,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(7), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltSerihu - 10, fltextWS + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img7 = PictureBox7.Image
         If Not img7 Is Nothing Then
             e.Graphics.DrawImage(img7, fltSerihu - 4, fltextWS + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltSerihu - 10, fltextWS + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 8, middle column, third row.
         intPick(1) = strRGB(8).IndexOf(",")
@@ -494,12 +514,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(8), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS2 - 10, fltextWS + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img8 = PictureBox8.Image
         If Not img8 Is Nothing Then
             e.Graphics.DrawImage(img8, fltextWS2 - 4, fltextWS + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS2 - 10, fltextWS + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 9, right column, third row.
         intPick(1) = strRGB(9).IndexOf(",")
@@ -510,12 +532,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(9), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS1 - 10, fltextWS + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img9 = PictureBox9.Image
         If Not img9 Is Nothing Then
             e.Graphics.DrawImage(img9, fltextWS1 - 4, fltextWS + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS1 - 10, fltextWS + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 10, left column, bottom row, whose top comes from fltextWS3.
         intPick(1) = strRGB(10).IndexOf(",")
@@ -526,12 +550,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(10), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltSerihu - 10, fltextWS3 + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img10 = PictureBox10.Image
         If Not img10 Is Nothing Then
             e.Graphics.DrawImage(img10, fltSerihu - 4, fltextWS3 + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltSerihu - 10, fltextWS3 + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 11, middle column, bottom row.
         intPick(1) = strRGB(11).IndexOf(",")
@@ -542,12 +568,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(11), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS2 - 10, fltextWS3 + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img11 = PictureBox11.Image
         If Not img11 Is Nothing Then
             e.Graphics.DrawImage(img11, fltextWS2 - 4, fltextWS3 + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS2 - 10, fltextWS3 + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
         ' Cell 12, right column, bottom row.
         intPick(1) = strRGB(12).IndexOf(",")
@@ -558,12 +586,14 @@ Public Class FormB11
         intB0 = Mid(strRGB(12), intPick(2) + 2, intLoop - intPick(2) - 1)
         selectionBrush = New SolidBrush(Color.FromArgb(intR0, intG0, intB0))
         e.Graphics.FillRectangle(selectionBrush, fltextWS1 - 10, fltextWS3 + 20, intHA, intWS)
+        selectionBrush.Dispose()
         img12 = PictureBox12.Image
         If Not img12 Is Nothing Then
             e.Graphics.DrawImage(img12, fltextWS1 - 4, fltextWS3 + 26, fltWS, fltHA)
         Else
             Dim selectionBrush0 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(selectionBrush0, fltextWS1 - 10, fltextWS3 + 20, intHA, intWS)
+            selectionBrush0.Dispose()
         End If
 
 
@@ -834,7 +864,7 @@ L0:
         Dim sFiles() As String
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
         With PictureBox3
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox3, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -933,7 +963,7 @@ L0:
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox4
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox4, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1032,7 +1062,7 @@ L0:
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox5
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox5, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1131,7 +1161,7 @@ L0:
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox6
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox6, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1227,7 +1257,7 @@ L0:
         Dim sFiles() As String
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
         With PictureBox7
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox7, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1325,7 +1355,7 @@ L0:
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox8
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox8, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1423,7 +1453,7 @@ L0:
         Dim sFiles() As String
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
         With PictureBox9
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox9, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1519,7 +1549,7 @@ L0:
         Dim sFiles() As String
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
         With PictureBox10
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox10, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1616,7 +1646,7 @@ L0:
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
 
         With PictureBox11
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox11, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
@@ -1713,7 +1743,7 @@ L0:
         Dim sFiles() As String
         sFiles = e.Data.GetData(DataFormats.FileDrop, False)
         With PictureBox12
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(PictureBox12, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
