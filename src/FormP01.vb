@@ -20,7 +20,9 @@ Public Class FormP01
     ''' </summary>
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As New IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -52,8 +54,8 @@ Public Class FormP01
     End Sub
 
     ''' <summary>
-    ''' Each call builds the download address from the clipboard text and starts an asynchronous
-    ''' download into pic.png. The method returns before the file is written.
+    ''' Each call builds the download address from the clipboard text and downloads it into
+    ''' pic.png. The method returns after the file is written.
     ''' </summary>
     Public Sub GetimgFileName()
         intDrag = 1
@@ -63,7 +65,10 @@ Public Class FormP01
         Dim wc As System.Net.WebClient = Nothing
         Dim fileUri As New System.Uri(wvFaleName)
         wc = New System.Net.WebClient()
-        wc.DownloadFileAsync(fileUri, strFilePic)
+        Try
+            wc.DownloadFile(fileUri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         wc.Dispose()
     End Sub
 
@@ -165,8 +170,8 @@ Public Class FormP01
 
             If intMove = 1 Then
 
-                SChangeImage(PictureBox1, e.Data.GetData(DataFormats.Bitmap))
                 CheckPic()
+                SChangeImage(PictureBox1, e.Data.GetData(DataFormats.Bitmap))
                 ' After a move drop back onto this box, slot 1 is restored from the name CheckPic
                 ' shifted into slot 0.
                 ImageFileName(1) = ImageFileName(0)
@@ -358,12 +363,15 @@ L0:
         Dim DrawColor As SolidBrush = New SolidBrush(Color.FromArgb(255, 255, 255))
 
         e.Graphics.FillRectangle(DrawColor, 0, 0, 600, 400)
+        DrawColor.Dispose()
 
         Dim TextImage1 As Image = System.Drawing.Image.FromFile("c:\weldatec-mimenix\cbpic\p01\TextTitle1.png")
         Dim TextImage2 As Image = System.Drawing.Image.FromFile("c:\weldatec-mimenix\cbpic\p01\TextTitle2.png")
 
         e.Graphics.DrawImage(TextImage1, 100 + LeftMarginX, 40 + LeftMarginY, 362, 90)
         e.Graphics.DrawImage(TextImage2, 250 + LeftMarginX, 150 + LeftMarginY, 217, 110)
+        TextImage1.Dispose()
+        TextImage2.Dispose()
 
         img = Me.PictureBox1.Image
 

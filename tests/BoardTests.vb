@@ -67,6 +67,17 @@ Public Class BoardTests
         Assert.AreEqual(size, board.PictureBox3.Size)
     End Sub
 
+    ' Job 13, P01: the photo dragged and dropped back onto its own slot keeps its name.
+    <Test>
+    Public Sub PhotoDroppedBackOntoItsSlotKeepsItsName()
+        OpenBoard("P01")
+        Dim board = Forms.FormP01
+        DropFromCatalogue(board.PictureBox1, "c00001.png", Staged)
+        DragPicture(board.PictureBox1, board.PictureBox1)
+        Assert.AreEqual(Red.ToArgb(), Colour(board.PictureBox1))
+        Assert.AreEqual("c00001.png", board.ImageFileName(1))
+    End Sub
+
     ' Job 14: a frame box takes the chosen colour, kept as "R,G,B" and printed behind the
     ' picture; one, two and three digit parts all come through PrintPage's parsing.
     <Test>
