@@ -19,7 +19,9 @@ Public Class FormP02
         Dim fs As New System.IO.FileStream( _
             filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
         'ImageオブジェクトをFileStreamから作成
-        Dim img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+        Dim src As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+        Dim img As System.Drawing.Image = New System.Drawing.Bitmap(src)
+        src.Dispose()
         fs.Close()
 
         Return img
@@ -140,6 +142,7 @@ Public Class FormP02
 
         Dim SolidBrushTemp As New SolidBrush(Color.FromArgb(255, 255, 255))
         e.Graphics.FillRectangle(SolidBrushTemp, 0, 0, 400, 600)
+        SolidBrushTemp.Dispose()
 
         'PictureBoxのImageを取得
         img = PictureBox1.BackgroundImage
