@@ -27,7 +27,9 @@ Public Class FormP03
     ''' </summary>
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -64,7 +66,10 @@ Public Class FormP03
         Dim wc As Net.WebClient = Nothing
         Dim req As New Uri(wvFaleName)
         wc = New Net.WebClient()
-        wc.DownloadFileAsync(req, strFilePic)
+        Try
+            wc.DownloadFile(req, strFilePic)
+        Catch ex As Net.WebException
+        End Try
         wc.Dispose()
 
     End Sub
@@ -203,6 +208,7 @@ Public Class FormP03
         Dim MyBrushW As New SolidBrush(Color.FromArgb(255, 255, 255))
         ' Clears the 600 × 400 print area to white before anything is drawn.
         e.Graphics.FillRectangle(MyBrushW, 0, 0, 600, 400)
+        MyBrushW.Dispose()
 
         Dim img6 As System.Drawing.Image = System.Drawing.Image.FromFile("c:\weldatec-mimenix\cbpic\p03\TextTitle.png")
         e.Graphics.DrawImage(img6, strx + 30, stry + 20, 500, 64)
@@ -220,6 +226,7 @@ Public Class FormP03
 
         Dim MyBrushb As New SolidBrush(Color.FromArgb(intR, intG, intB))
         e.Graphics.FillRectangle(MyBrushb, strx + 40, stry + 100, intW, intH)
+        MyBrushb.Dispose()
 
         img1 = PictureBox1.Image
         If Not img1 Is Nothing Then
@@ -229,6 +236,7 @@ Public Class FormP03
             ' behind a picture.
             Dim MyBrushW1 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(MyBrushW1, strx + 40, stry + 100, intW, intH)
+            MyBrushW1.Dispose()
         End If
 
         'image2のデータ
@@ -241,12 +249,14 @@ Public Class FormP03
 
         Dim MyBrushc As New SolidBrush(Color.FromArgb(intR, intG, intB))
         e.Graphics.FillRectangle(MyBrushc, strx + 305, stry + 100, intW, intH)
+        MyBrushc.Dispose()
         img2 = PictureBox2.Image
         If Not img2 Is Nothing Then
             e.Graphics.DrawImage(img2, strx + 310, stry + 105, intW1, intH1)
         Else
             Dim MyBrushW2 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(MyBrushW2, strx + 305, stry + 100, intW, intH)
+            MyBrushW2.Dispose()
         End If
 
         img6.Dispose()
