@@ -20,7 +20,9 @@ Public Class FormP04
     ''' </summary>
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As New System.IO.FileStream(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function 'CreateImage
@@ -62,8 +64,11 @@ Public Class FormP04
         Dim wc As Net.WebClient = Nothing
         Dim dlUri As System.Uri = New Uri(wvFaleName)
         wc = New Net.WebClient()
-        ' DownloadFileAsync returns at once, and pic.png is written in the background.
-        wc.DownloadFileAsync(dlUri, strFilePic)
+        ' DownloadFile returns only once pic.png has been written.
+        Try
+            wc.DownloadFile(dlUri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         wc.Dispose()
     End Sub
     Public Sub Start()
@@ -184,6 +189,7 @@ Public Class FormP04
             ' not appear in the print.
             Dim myBrush1b = New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush1b, xL0 + 20, yL0 + 120, 165, 165)
+            myBrush1b.Dispose()
         End If
         Dim a2(2) As Integer
         a2(1) = strRGB(2).IndexOf(",")
@@ -201,6 +207,7 @@ Public Class FormP04
         Else
             Dim myBrush2b = New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush2b, xL0 + 199, yL0 + 120, 165, 165)
+            myBrush2b.Dispose()
         End If
         Dim a3(2) As Integer
         a3(1) = strRGB(3).IndexOf(",")
@@ -217,11 +224,16 @@ Public Class FormP04
         Else
             Dim myBrush3b = New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush3b, xL0 + 376, yL0 + 120, 165, 165)
+            myBrush3b.Dispose()
         End If
 
         ' Img0 was read with FromFile, which keeps TextTitle.png open until it is disposed; Start
         ' overwrites that file.
         Img0.Dispose()
+        myBrush4.Dispose()
+        myBrush1.Dispose()
+        myBrush2.Dispose()
+        myBrush3.Dispose()
         e.Graphics.DrawString(Form2.credit, Form2.fnt, Brushes.Black, 187.0F + wPDF, 345.0F)
         ' The whole card fits on one page.
         e.HasMorePages = False
