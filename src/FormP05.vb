@@ -17,7 +17,9 @@ Public Class FormP05
     ''' </summary>
     Public Shared Function CreateImage(filename As String) As Image
         Dim fs As New System.IO.FileStream(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -63,9 +65,12 @@ Public Class FormP05
         Dim wc As System.Net.WebClient = Nothing
         Dim uri As New System.Uri(wvFaleName)
         wc = New System.Net.WebClient
-        ' The download runs in the background and this method returns at once; the drop handler
-        ' loads strFilePic later, and any failure there is caught by its On Error jump.
-        wc.DownloadFileAsync(uri, strFilePic)
+        ' The download finishes before this method returns; the drop handler loads strFilePic
+        ' later, and any failure there is caught by its On Error jump.
+        Try
+            wc.DownloadFile(uri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         wc.Dispose()
     End Sub
     ''' <summary>
@@ -204,6 +209,7 @@ Public Class FormP05
             ' cell prints blank.
             Dim hBrushx As New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(hBrushx, ori + 130, mati + 75, intSize, intSize0)
+            hBrushx.Dispose()
         End If
         '/////////////////////////////////////////二つめ////////////////////////////////////////////////
         aRGB(1) = strRGB(2).IndexOf(",")
@@ -220,6 +226,7 @@ Public Class FormP05
         Else
             Dim hBrushx As New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(hBrushx, ori + 310, mati + 75, intSize, intSize0)
+            hBrushx.Dispose()
         End If
         '////////////////////////////////////////三つめ/////////////////////////////////////////////////
         aRGB(1) = strRGB(3).IndexOf(",")
@@ -236,6 +243,7 @@ Public Class FormP05
         Else
             Dim hBrushx As New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(hBrushx, ori + 130, mati + 215, intSize, intSize0)
+            hBrushx.Dispose()
         End If
         '////////////////////////////////////////四つめ/////////////////////////////////////////////////
         aRGB(1) = strRGB(4).IndexOf(",")
@@ -252,7 +260,13 @@ Public Class FormP05
         Else
             Dim hBrushx As New System.Drawing.SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(hBrushx, ori + 310, mati + 215, intSize, intSize0)
+            hBrushx.Dispose()
         End If
+        hBrush.Dispose()
+        hBrush0.Dispose()
+        hBrush2.Dispose()
+        hBrush8.Dispose()
+        hBrush7.Dispose()
         myImage.Dispose()
         '/////////////////////////////////////////////////////////////////////////////////////
 
