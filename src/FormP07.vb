@@ -25,7 +25,9 @@ Public Class FormP07
           FileMode.Open, _
           FileAccess.Read _
         )
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -72,8 +74,7 @@ Public Class FormP07
 
     ''' <summary>
     ''' The address is a fixed prefix plus the clipboard text, and the download is saved as pic.png
-    ''' under strPath0. DownloadFileAsync returns at once while the file is written in the
-    ''' background.
+    ''' under strPath0. DownloadFile returns only after the file has been written.
     ''' </summary>
     Sub GetimgFileName()
         intDrag = 1
@@ -84,7 +85,10 @@ Public Class FormP07
         ' here catches it.
         Dim wUri As Uri = New Uri(wvFaleName)
         wFileDLF = New WebClient
-        wFileDLF.DownloadFileAsync(wUri, strFilePic)
+        Try
+            wFileDLF.DownloadFile(wUri, strFilePic)
+        Catch ex As WebException
+        End Try
         wFileDLF.Dispose()
 
     End Sub
@@ -257,6 +261,7 @@ Public Class FormP07
         Else
             Dim myBrush111 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush111, Xx + 50, Yy + 75, Y_L, Y_T)
+            myBrush111.Dispose()
         End If
         intLocationE(1) = strRGB(2).IndexOf(",")  '1939
         intLocationE(2) = strRGB(2).LastIndexOf(",") '3719
@@ -273,6 +278,7 @@ Public Class FormP07
         Else
             Dim myBrush12 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush12, Xx + 217, Yy + 75, Y_L, Y_T)
+            myBrush12.Dispose()
         End If
         intLocationE(1) = strRGB(3).IndexOf(",")  '1939
         intLocationE(2) = strRGB(3).LastIndexOf(",") '3719
@@ -289,6 +295,7 @@ Public Class FormP07
         Else
             Dim myBrush13 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush13, Xx + 390, Yy + 75, Y_L, Y_T)
+            myBrush13.Dispose()
         End If
         intLocationE(1) = strRGB(4).IndexOf(",")  '1939
         intLocationE(2) = strRGB(4).LastIndexOf(",") '3719
@@ -305,6 +312,7 @@ Public Class FormP07
         Else
             Dim myBrush113 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush113, Xx + 50, Yy + 210, Y_L, Y_T)
+            myBrush113.Dispose()
         End If
         intLocationE(1) = strRGB(5).IndexOf(",")  '1939
         intLocationE(2) = strRGB(5).LastIndexOf(",") '3719
@@ -321,6 +329,7 @@ Public Class FormP07
         Else
             Dim myBrush114 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush114, Xx + 217, Yy + 210, Y_L, Y_T)
+            myBrush114.Dispose()
         End If
         intLocationE(1) = strRGB(6).IndexOf(",")  '1939
         intLocationE(2) = strRGB(6).LastIndexOf(",") '3719
@@ -337,10 +346,18 @@ Public Class FormP07
         Else
             Dim myBrush115 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush115, Xx + 390, Yy + 210, Y_L, Y_T)
+            myBrush115.Dispose()
         End If
 
 
         imageTitle.Dispose()
+        myBrush.Dispose()
+        myBrush11.Dispose()
+        myBrush1.Dispose()
+        myBrush2.Dispose()
+        myBrush3.Dispose()
+        myBrush4.Dispose()
+        myBrush5.Dispose()
 
         ' The credit line uses Form2's text and font at a fixed position and shifts with DX like
         ' the rest of the layout.
