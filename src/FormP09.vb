@@ -24,7 +24,9 @@ Public Class FormP09
             System.IO.FileMode.Open, _
             System.IO.FileAccess.Read)
         '画像 ファイル オブジェクトを生成
-        Dim image As Image = System.Drawing.Image.FromStream(stream)
+        Dim streamImage As Image = System.Drawing.Image.FromStream(stream)
+        Dim image As Image = New Bitmap(streamImage)
+        streamImage.Dispose()
         'ストリームを閉じる
         stream.Close()
 
@@ -138,6 +140,7 @@ Public Class FormP09
         ' The white card area is painted first so the later drawing sits on white. Units are
         ' hundredths of an inch by default.
         e.Graphics.FillRectangle(SB, 0, 0, 600, 400)
+        SB.Dispose()
 
         ' バナー?描画
         Dim img0 As Image = Image.FromFile("c:\weldatec-mimenix\cbpic\p09\TextTitle.png")
