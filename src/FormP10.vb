@@ -19,7 +19,9 @@ Public Class FormP10
     ''' </summary>
     Public Shared Function CreateImage(filename As String) As Image
         Dim stream As FileStream = New FileStream(filename, FileMode.Open, FileAccess.Read)
-        Dim image As Image = Image.FromStream(stream)
+        Dim streamImage As Image = Drawing.Image.FromStream(stream)
+        Dim image As Image = New Bitmap(streamImage)
+        streamImage.Dispose()
         stream.Close()
         Return image
     End Function
@@ -56,9 +58,12 @@ Public Class FormP10
         Dim wc As System.Net.WebClient = Nothing
         Dim u As System.Uri = New System.Uri(wvFaleName)
         wc = New System.Net.WebClient
-        ' The download is asynchronous and returns before pic.png is written. A drop that arrives
-        ' too early fails in Image.FromFile, and On Error sends control to L0.
-        wc.DownloadFileAsync(u, strFilePic)
+        ' The download finishes before DragEnter returns, so pic.png is complete when the drop
+        ' reads it. A failed download is ignored here, and the drop's load then decides.
+        Try
+            wc.DownloadFile(u, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         wc.Dispose()
     End Sub
     Sub Start()
@@ -163,6 +168,7 @@ Public Class FormP10
 
         Dim kpa As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
         e.Graphics.FillRectangle(kpa, 0, 0, 600, 400)
+        kpa.Dispose()
         '左背景
         strB1(1) = strRGB(1).IndexOf(",")   '先頭から","の位置
         strB1(2) = strRGB(1).LastIndexOf(",")   '末尾から","の位置
@@ -176,6 +182,7 @@ Public Class FormP10
         Dim hW As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(newA, newB, newC))
 
         e.Graphics.FillRectangle(hW, X + 40, Y + 80, wakuA, wakuB)
+        hW.Dispose()
 
         imgA = PictureBox1.Image
         If imgA IsNot Nothing Then
@@ -187,6 +194,7 @@ Public Class FormP10
             ' With no image, white paints over the chosen colour, so an empty frame prints as
             ' plain white.
             e.Graphics.FillRectangle(k1, X + 40, Y + 80, wakuA, wakuB)
+            k1.Dispose()
         End If
 
         '右背景
@@ -199,6 +207,7 @@ Public Class FormP10
         Dim hY As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(newA, newB, newC))
         ' The right frame sits 305 from X, which is the left frame's 40 plus 265.
         e.Graphics.FillRectangle(hY, X + 305, Y + 80, wakuA, wakuB)
+        hY.Dispose()
 
         imgB = PictureBox2.Image
         If imgB IsNot Nothing Then
@@ -206,6 +215,7 @@ Public Class FormP10
         Else
             Dim k2 As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(k2, X + 305, Y + 80, wakuA, wakuB)
+            k2.Dispose()
         End If
         e.Graphics.DrawString(Form2.credit, Form2.fnt, Brushes.Black, 187.0F + strB, 345)
 
