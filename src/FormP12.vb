@@ -41,7 +41,9 @@ Public Class FormP12
     ''' </summary>
     Public Shared Function CreateImage(filename As String) As Image
         Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -80,9 +82,14 @@ Public Class FormP12
         Dim wc As Net.WebClient = Nothing
         Dim uri As New Uri(wvFaleName)
         wc = New Net.WebClient()
-        ' Returns before the download completes; pic.png is read only later, when the drop
-        ' happens.
-        wc.DownloadFileAsync(uri, strFilePic)
+        ' Returns after the download completes; pic.png is read only later, when the drop
+        ' happens. If the download fails, intDrag is cleared so no drop reads pic.png.
+        Try
+            wc.DownloadFile(uri, strFilePic)
+        Catch ex As Net.WebException
+            intDrag = 0
+            Console.WriteLine(ex.Message)
+        End Try
 
         'ダウンロードしたオブジェクトを破棄する
         wc.Dispose()
@@ -220,7 +227,7 @@ Public Class FormP12
         H2 = PictureBox11.Height * h09
 
         ' The white page background is painted first; everything after is drawn on top of it.
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), 0, 0, 600, 400)
+        e.Graphics.FillRectangle(Brushes.White, 0, 0, 600, 400)
 
         ' Parses strRGB as "R,G,B". Mid is 1-based and IndexOf is 0-based, hence the +2. For
         ' "0,128,255": commas at 1 and 5, length 9, so R = Mid(s,1,1) = "0", G = Mid(s,3,3) =
@@ -232,7 +239,9 @@ Public Class FormP12
         R = Mid(strRGB(1), 1, RGB(1))
         G = Mid(strRGB(1), RGB(1) + 2, RGB(2) - RGB(1) - 1)
         B = Mid(strRGB(1), RGB(2) + 2, I4 - RGB(2) - 1)
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(R, G, B)), dx + 130, dy + 55, w1, h1)
+        Using br As New SolidBrush(Color.FromArgb(R, G, B))
+            e.Graphics.FillRectangle(br, dx + 130, dy + 55, w1, h1)
+        End Using
         img1 = PictureBox1.Image
         If img1 IsNot Nothing Then
             ' The picture is scaled to W2 × H2 whatever its aspect ratio, unlike the Zoom mode
@@ -241,7 +250,7 @@ Public Class FormP12
         Else
             ' An empty slot is painted white over its colour fill, so it prints blank whatever
             ' colour was chosen.
-            e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), dx + 130, dy + 55, w1, h1)
+            e.Graphics.FillRectangle(Brushes.White, dx + 130, dy + 55, w1, h1)
         End If
 
         RGB(1) = strRGB(2).IndexOf(",")
@@ -250,12 +259,14 @@ Public Class FormP12
         R = Mid(strRGB(2), 1, RGB(1))
         G = Mid(strRGB(2), RGB(1) + 2, RGB(2) - RGB(1) - 1)
         B = Mid(strRGB(2), RGB(2) + 2, I4 - RGB(2) - 1)
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(R, G, B)), dx + 310, dy + 55, w1, h1)
+        Using br As New SolidBrush(Color.FromArgb(R, G, B))
+            e.Graphics.FillRectangle(br, dx + 310, dy + 55, w1, h1)
+        End Using
         img2 = PictureBox2.Image
         If img2 IsNot Nothing Then
             e.Graphics.DrawImage(img2, dx + 315, dy + 60, W2, H2)
         Else
-            e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), dx + 310, dy + 55, w1, h1)
+            e.Graphics.FillRectangle(Brushes.White, dx + 310, dy + 55, w1, h1)
         End If
 
         RGB(1) = strRGB(3).IndexOf(",")
@@ -264,12 +275,14 @@ Public Class FormP12
         R = Mid(strRGB(3), 1, RGB(1))
         G = Mid(strRGB(3), RGB(1) + 2, RGB(2) - RGB(1) - 1)
         B = Mid(strRGB(3), RGB(2) + 2, I4 - RGB(2) - 1)
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(R, G, B)), dx + 130, dy + 195, w1, h1)
+        Using br As New SolidBrush(Color.FromArgb(R, G, B))
+            e.Graphics.FillRectangle(br, dx + 130, dy + 195, w1, h1)
+        End Using
         img3 = PictureBox3.Image
         If img3 IsNot Nothing Then
             e.Graphics.DrawImage(img3, dx + 135, dy + 200, W2, H2)
         Else
-            e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), dx + 130, dy + 195, w1, h1)
+            e.Graphics.FillRectangle(Brushes.White, dx + 130, dy + 195, w1, h1)
         End If
 
         RGB(1) = strRGB(4).IndexOf(",")
@@ -278,12 +291,14 @@ Public Class FormP12
         R = Mid(strRGB(4), 1, RGB(1))
         G = Mid(strRGB(4), RGB(1) + 2, RGB(2) - RGB(1) - 1)
         B = Mid(strRGB(4), RGB(2) + 2, I4 - RGB(2) - 1)
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(R, G, B)), dx + 310, dy + 195, w1, h1)
+        Using br As New SolidBrush(Color.FromArgb(R, G, B))
+            e.Graphics.FillRectangle(br, dx + 310, dy + 195, w1, h1)
+        End Using
         img4 = PictureBox4.Image
         If img4 IsNot Nothing Then
             e.Graphics.DrawImage(img4, dx + 315, dy + 200, W2, H2)
         Else
-            e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), dx + 310, dy + 195, w1, h1)
+            e.Graphics.FillRectangle(Brushes.White, dx + 310, dy + 195, w1, h1)
         End If
 
         ' The credit sits at y 345, below the lower row, which ends at 195 + 124 = 319.
@@ -311,8 +326,8 @@ Public Class FormP12
                 GoTo 1000
             End If
             If intMove = 0 Then
-                ' GetimgFileName sets intDrag to 1 on each DragEnter; it is cleared after one load
-                ' from pic.png.
+                ' GetimgFileName sets intDrag to 1 on each DragEnter whose download succeeds; it is
+                ' cleared after one load from pic.png.
                 If intDrag = 1 Then
                     SChangeImage(PictureBox1, Image.FromFile(strFilePic))
                     wvFaleName = Nothing
