@@ -26,7 +26,9 @@ Public Class FormP13
 		' The stream is closed before returning, so the file is not held open. The drop handlers
 		' delete the file right after loading it.
 		Dim fs As New System.IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
-		Dim tmp As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+		Dim src As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+		Dim tmp As System.Drawing.Image = New System.Drawing.Bitmap(src)
+		src.Dispose()
 		fs.Close()
 		Return tmp
 	End Function
@@ -94,9 +96,12 @@ Public Class FormP13
 		Dim fClient As Net.WebClient = Nothing
 		Dim u As New Uri(wvFaleName)
 		fClient = New Net.WebClient()
-		' This returns before the download completes. The drop handlers read the same pic.png
+		' This returns after the download completes. The drop handlers read the same pic.png
 		' path.
-		fClient.DownloadFileAsync(u, strFilePic)
+		Try
+			fClient.DownloadFile(u, strFilePic)
+		Catch ex As Net.WebException
+		End Try
 
 		fClient.Dispose()
 	End Sub
@@ -285,6 +290,7 @@ Public Class FormP13
             ' An empty slot is painted white over its colour fill, so a slot colour only shows on
             ' paper behind a picture.
             e.Graphics.FillRectangle(br11, adjusted + 50, adjustY + 35, pw, ph)
+            br11.Dispose()
         End If
 
 
@@ -304,6 +310,7 @@ Public Class FormP13
         Else
 			Dim br22 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br22, adjusted + 50 + 167, adjustY + 35, pw, ph)
+            br22.Dispose()
         End If
 
 
@@ -324,6 +331,7 @@ Public Class FormP13
         Else
 			Dim br33 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br33, adjusted + 50 + 340, adjustY + 35, pw, ph)
+            br33.Dispose()
         End If
 
         '-------------------------------------------------------------------------------------
@@ -342,6 +350,7 @@ Public Class FormP13
         Else
 			Dim br44 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br44, adjusted + 50 + 80, adjustY + 190, pw, ph)
+            br44.Dispose()
         End If
 
 
@@ -362,10 +371,17 @@ Public Class FormP13
         Else
 			Dim br55 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br55, adjusted + 50 + 255, adjustY + 190, pw, ph)
+            br55.Dispose()
         End If
 
 
         imgTitle.Dispose()
+        br01.Dispose()
+        br.Dispose()
+        br2.Dispose()
+        br3.Dispose()
+        br4.Dispose()
+        br5.Dispose()
 
         e.Graphics.DrawString(Form2.credit, Form2.fnt, Brushes.Black, 187 + adjustX, 345)
 
