@@ -19,7 +19,10 @@ Public Class FormP16
     Public ImageFileName(2) As String
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As New IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim ms As New IO.MemoryStream()
+        fs.CopyTo(ms)
+        ms.Position = 0
+        Dim img As Image = Image.FromStream(ms)
         fs.Close()
         Return img
     End Function
@@ -119,6 +122,7 @@ Public Class FormP16
 
         Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
         e.Graphics.FillRectangle(myBrush, 0, 0, 600, 400)
+        myBrush.Dispose()
 
         img2 = PictureBox1.BackgroundImage
         ' The top-left corner is at (55, 20), or (70, 20) with the shift.
