@@ -129,7 +129,7 @@ Public Class FormPc01
         If bReturn = Windows.Forms.DialogResult.OK Then
 
             RichTextBox1.SelectionFont = FontDialog1.Font
-            RichTextBox1.SelectionColor = FontDialog1.Color
+            If Not RichTextBox1.SelectionColor.IsEmpty Then RichTextBox1.SelectionColor = FontDialog1.Color
         End If
     End Sub
 
@@ -148,7 +148,7 @@ Public Class FormPc01
 
         If bReturn = Windows.Forms.DialogResult.OK Then
             RichTextBox2.SelectionFont = FontDialog1.Font
-            RichTextBox2.SelectionColor = FontDialog1.Color
+            If Not RichTextBox2.SelectionColor.IsEmpty Then RichTextBox2.SelectionColor = FontDialog1.Color
         End If
 
     End Sub
