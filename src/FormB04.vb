@@ -38,17 +38,17 @@ Public Class FormB04
 
     'ファイルイメージをイメージオブジェクトに変換する関数
     Public Shared Function CreateImage(ByVal filename As String) As Image
-        ' The stream is closed before returning, so the image does not keep the file open. The
+        ' The file is read into memory and closed before returning, so the image does not keep
+        ' the file open; the memory stream stays with the image for its life. The
         ' drop handlers delete that same file right after loading it.
-        Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
+        Dim fs As New MemoryStream(File.ReadAllBytes(filename))
         Dim img As Image = Image.FromStream(fs)
-        fs.Close()
 
         Return img
     End Function
     ''' <summary>
     ''' Resets the board. Disposes the pictures in cells 1 to 7, clears the file names, sets the
-    ''' colour strings to "224,224,224" with the page colour white, and sets intDrag so the next
+    ''' colour strings to "210,210,210" with the page colour white, and sets intDrag so the next
     ''' drop loads a new picture. The fixed picture in PictureBox8 and the frame colours on screen
     ''' are left unchanged.
     ''' </summary>
@@ -83,7 +83,7 @@ Public Class FormB04
         End If
         For i As Integer = 0 To 9
             ImageFileName(i) = ""
-            strRGB(i) = "224,224,224"
+            strRGB(i) = "210,210,210"
         Next
         ' Slot 0 is the page background, which PrintPage draws before the title.
         strRGB(0) = "255,255,255"
@@ -101,9 +101,12 @@ Public Class FormB04
         strFilePic = strPath0 & "pic.png"
         Dim myUri As System.Uri = New System.Uri(wvFaleName)
         myWebClient = New System.Net.WebClient()
-        ' DownloadFileAsync returns at once and writes the file in the background, to the same
+        ' DownloadFile returns only after the file is written, to the same
         ' pic.png path the drop handler reads.
-        myWebClient.DownloadFileAsync(myUri, strFilePic)
+        Try
+            myWebClient.DownloadFile(myUri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         myWebClient.Dispose()
     End Sub
     ''' <summary>
@@ -497,9 +500,9 @@ L0:
         On Error GoTo L0
         strFile = e.Data.GetData(DataFormats.FileDrop, False)
         Dim myPictureBox As PictureBox = PictureBox3
-        ' Cells 3 to 7 switch to AutoSize during the drop; L0 always sets Zoom back, including
-        ' after an error.
-        myPictureBox.SizeMode = PictureBoxSizeMode.AutoSize
+        ' Cells 3 to 7 stay in Zoom during the drop, so they keep their layout size; L0 always
+        ' sets Zoom again, including after an error.
+        myPictureBox.SizeMode = PictureBoxSizeMode.Zoom
         If intMove = 1 Then
             SChangeImage(PictureBox3, CType(e.Data.GetData(DataFormats.Bitmap), Image))
             CheckPic()
@@ -601,7 +604,7 @@ L0:
         On Error GoTo L0
         strFile = e.Data.GetData(DataFormats.FileDrop, False)
         Dim myPictureBox As PictureBox = PictureBox4
-        myPictureBox.SizeMode = PictureBoxSizeMode.AutoSize
+        myPictureBox.SizeMode = PictureBoxSizeMode.Zoom
         If intMove = 1 Then
             SChangeImage(PictureBox4, CType(e.Data.GetData(DataFormats.Bitmap), Image))
             CheckPic()
@@ -703,7 +706,7 @@ L0:
         On Error GoTo L0
         strFile = e.Data.GetData(DataFormats.FileDrop, False)
         Dim myPictureBox As PictureBox = PictureBox5
-        myPictureBox.SizeMode = PictureBoxSizeMode.AutoSize
+        myPictureBox.SizeMode = PictureBoxSizeMode.Zoom
         If intMove = 1 Then
             SChangeImage(PictureBox5, CType(e.Data.GetData(DataFormats.Bitmap), Image))
             CheckPic()
@@ -804,7 +807,7 @@ L0:
         On Error GoTo L0
         strFile = e.Data.GetData(DataFormats.FileDrop, False)
         Dim myPictureBox As PictureBox = PictureBox6
-        myPictureBox.SizeMode = PictureBoxSizeMode.AutoSize
+        myPictureBox.SizeMode = PictureBoxSizeMode.Zoom
         If intMove = 1 Then
             SChangeImage(PictureBox6, CType(e.Data.GetData(DataFormats.Bitmap), Image))
             CheckPic()
@@ -905,7 +908,7 @@ L0:
         On Error GoTo L0
         strFile = e.Data.GetData(DataFormats.FileDrop, False)
         Dim myPictureBox As PictureBox = PictureBox7
-        myPictureBox.SizeMode = PictureBoxSizeMode.AutoSize
+        myPictureBox.SizeMode = PictureBoxSizeMode.Zoom
         If intMove = 1 Then
             SChangeImage(PictureBox7, CType(e.Data.GetData(DataFormats.Bitmap), Image))
             CheckPic()
@@ -1260,6 +1263,7 @@ L0:
         If myPic1 Is Nothing Then
             Dim sb As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(sb, intMargin1 - 10, intMarginH1 - 10, intWidth, intHeight)
+            sb.Dispose()
         End If
         '背景色
         intRGB(1) = strRGB(2).IndexOf(",")
@@ -1276,6 +1280,7 @@ L0:
         If myPic2 Is Nothing Then
             Dim sb As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(sb, intMargin2 - 10, intMarginH1 - 10, intWidth, intHeight)
+            sb.Dispose()
         End If
 
         '背景色
@@ -1293,6 +1298,7 @@ L0:
         If myPic3 Is Nothing Then
             Dim sb As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(sb, intMargin3 - 10, intMarginH1 - 10, intWidth, intHeight)
+            sb.Dispose()
         End If
 
         '背景色
@@ -1310,6 +1316,7 @@ L0:
         If myPic4 Is Nothing Then
             Dim sb As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(sb, intMargin1 - 10, intMarginH2 - 10, intWidth, intHeight)
+            sb.Dispose()
         End If
 
         '背景色
@@ -1327,6 +1334,7 @@ L0:
         If myPic5 Is Nothing Then
             Dim sb As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(sb, intMargin2 - 10, intMarginH2 - 10, intWidth, intHeight)
+            sb.Dispose()
         End If
 
         '背景色
@@ -1344,6 +1352,7 @@ L0:
         If myPic6 Is Nothing Then
             Dim sb As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(sb, intMargin3 - 10, intMarginH2 - 10, intWidth, intHeight)
+            sb.Dispose()
         End If
 
         '３段目
@@ -1362,6 +1371,7 @@ L0:
         If myPic7 Is Nothing Then
             Dim sb As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(sb, intMargin1 - 10, intMarginH3 - 10, intWidth, intHeight)
+            sb.Dispose()
         End If
 
         '背景色
@@ -1383,6 +1393,15 @@ L0:
 
         ' Releases the hold Image.FromFile keeps on TextTitle.png.
         myPicTitle.Dispose()
+        sb1.Dispose()
+        sb2.Dispose()
+        sb22.Dispose()
+        sb202.Dispose()
+        sb10.Dispose()
+        sb20.Dispose()
+        sb21.Dispose()
+        sb22g.Dispose()
+        sb222g.Dispose()
 
         'クレジットを挿入する
         e.Graphics.DrawString(Form2.credit, Form2.fnt, Brushes.Black, 405 + intMarginLeft, 1100)
