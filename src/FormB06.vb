@@ -45,7 +45,9 @@ Public Class FormB06
         Dim fs As New System.IO.FileStream(filename, _
             System.IO.FileMode.Open, System.IO.FileAccess.Read)
         'FileStreamからImageを作成
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         'ファイルを閉じる
         fs.Close()
 
@@ -97,10 +99,10 @@ Public Class FormB06
             PictureBox12.Image.Dispose()
             PictureBox12.Image = Nothing
         End If
-        ' Resets slots 0 to 12. The grey 224,224,224 is the frames' back colour in the designer.
+        ' Resets slots 0 to 12. The grey 210,210,210 is the frames' back colour that Start sets.
         For i = 0 To 12
             Me.ImageFileName(i) = ""
-            strRGB(i) = "224,224,224"
+            strRGB(i) = "210,210,210"
         Next i
         ' After a reset the page background prints white.
         strRGB(0) = "255,255,255"
@@ -120,9 +122,12 @@ Public Class FormB06
         strFilePic = strPath0 & "pic.png"
         Dim myUri As New Uri("" & wvFaleName & "")
         myWebClient = New System.Net.WebClient()
-        ' DownloadFileAsync returns at once, and pic.png is written later in the background. A
-        ' DragDrop reads whatever pic.png holds at that moment.
-        myWebClient.DownloadFileAsync(myUri, strFilePic)
+        ' DownloadFile returns once pic.png has been written, so a DragDrop reads the file for
+        ' this drag. A failed download is not reported here, and the drop then finds no pic.png.
+        Try
+            myWebClient.DownloadFile(myUri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         myWebClient.Dispose()
     End Sub
     Public Sub Start()
@@ -339,6 +344,7 @@ Public Class FormB06
         ' background colour from strRGB(0).
         Dim blueBrush As New SolidBrush(Color.FromArgb(red, green, blue))
         e.Graphics.FillRectangle(blueBrush, 0, 0, 1500, 2150)
+        blueBrush.Dispose()
 
         Dim Imgtitle As Drawing.Image
         ' FromFile holds TextTitle.png open until the Dispose after the last cell. The file must
@@ -360,6 +366,7 @@ Public Class FormB06
         Dim blueBrush1 As New SolidBrush(Color.FromArgb(red, green, blue))
         ' Cell 1 at x 47, y 180. Cells 2 and 3 use x 294 and 541 in the same row.
         e.Graphics.FillRectangle(blueBrush1, strSPACE3 - 10, strMoveY + 180, maxW, maxH)
+        blueBrush1.Dispose()
         myImage1 = PictureBox1.Image
         If Not myImage1 Is Nothing Then
             e.Graphics.DrawImage(myImage1, strSPACE3 - 4, strMoveY + 186, imageWidth, imageHeight)
@@ -368,6 +375,7 @@ Public Class FormB06
             ' when the cell holds a picture.
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strSPACE3 - 10, strMoveY + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         '塗る
@@ -382,6 +390,7 @@ Public Class FormB06
         Dim blueBrush2 As New SolidBrush(Color.FromArgb(red, green, blue))
         ' Cells 2, 3, 5 and 6 are one frame, from x 294 to 747 and y 180 to 621.
         e.Graphics.FillRectangle(blueBrush2, strMidX - 10, strMoveY + 180, strMaxX - strMidX + maxW, strMoveY2 - strMoveY + maxH)
+        blueBrush2.Dispose()
         ' The picture in it is PictureBox2's designer BackgroundImage, not a dropped image.
         myImage2 = PictureBox2.BackgroundImage
         If Not myImage2 Is Nothing Then
@@ -400,12 +409,14 @@ Public Class FormB06
         Dim blueBrush4 As New SolidBrush(Color.FromArgb(red, green, blue))
         ' Second row, cells 4 to 6, top at 235 + 180 = 415.
         e.Graphics.FillRectangle(blueBrush4, strSPACE3 - 10, strMoveY2 + 180, maxW, maxH)
+        blueBrush4.Dispose()
         myImage4 = PictureBox4.Image
         If Not myImage4 Is Nothing Then
             e.Graphics.DrawImage(myImage4, strSPACE3 - 4, strMoveY2 + 186, imageWidth, imageHeight)
         Else
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strSPACE3 - 10, strMoveY2 + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         '塗る
@@ -420,12 +431,14 @@ Public Class FormB06
         Dim blueBrush7 As New SolidBrush(Color.FromArgb(red, green, blue))
         ' Third row, cells 7 to 9, top at 465 + 180 = 645.
         e.Graphics.FillRectangle(blueBrush7, strSPACE3 - 10, strSPACE + 180, maxW, maxH)
+        blueBrush7.Dispose()
         myImage7 = PictureBox7.Image
         If Not myImage7 Is Nothing Then
             e.Graphics.DrawImage(myImage7, strSPACE3 - 4, strSPACE + 186, imageWidth, imageHeight)
         Else
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strSPACE3 - 10, strSPACE + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         '塗る
@@ -439,12 +452,14 @@ Public Class FormB06
 
         Dim blueBrush8 As New SolidBrush(Color.FromArgb(red, green, blue))
         e.Graphics.FillRectangle(blueBrush8, strMidX - 10, strSPACE + 180, maxW, maxH)
+        blueBrush8.Dispose()
         myImage8 = PictureBox8.Image
         If Not myImage8 Is Nothing Then
             e.Graphics.DrawImage(myImage8, strMidX - 4, strSPACE + 186, imageWidth, imageHeight)
         Else
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strMidX - 10, strSPACE + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         '塗る
@@ -458,12 +473,14 @@ Public Class FormB06
 
         Dim blueBrush9 As New SolidBrush(Color.FromArgb(red, green, blue))
         e.Graphics.FillRectangle(blueBrush9, strMaxX - 10, strSPACE + 180, maxW, maxH)
+        blueBrush9.Dispose()
         myImage9 = PictureBox9.Image
         If Not myImage9 Is Nothing Then
             e.Graphics.DrawImage(myImage9, strMaxX - 4, strSPACE + 186, imageWidth, imageHeight)
         Else
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strMaxX - 10, strSPACE + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         '塗る
@@ -478,12 +495,14 @@ Public Class FormB06
         Dim blueBrush10 As New SolidBrush(Color.FromArgb(red, green, blue))
         ' Fourth row, cells 10 to 12, top at 695 + 180 = 875.
         e.Graphics.FillRectangle(blueBrush10, strSPACE3 - 10, strMaxY + 180, maxW, maxH)
+        blueBrush10.Dispose()
         myImage10 = PictureBox10.Image
         If Not myImage10 Is Nothing Then
             e.Graphics.DrawImage(myImage10, strSPACE3 - 4, strMaxY + 186, imageWidth, imageHeight)
         Else
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strSPACE3 - 10, strMaxY + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         '塗る
@@ -497,12 +516,14 @@ Public Class FormB06
 
         Dim blueBrush11 As New SolidBrush(Color.FromArgb(red, green, blue))
         e.Graphics.FillRectangle(blueBrush11, strMidX - 10, strMaxY + 180, maxW, maxH)
+        blueBrush11.Dispose()
         myImage11 = PictureBox11.Image
         If Not myImage11 Is Nothing Then
             e.Graphics.DrawImage(myImage11, strMidX - 4, strMaxY + 186, imageWidth, imageHeight)
         Else
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strMidX - 10, strMaxY + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         '塗る
@@ -516,12 +537,14 @@ Public Class FormB06
 
         Dim blueBrush12 As New SolidBrush(Color.FromArgb(red, green, blue))
         e.Graphics.FillRectangle(blueBrush12, strMaxX - 10, strMaxY + 180, maxW, maxH)
+        blueBrush12.Dispose()
         myImage12 = Me.PictureBox12.Image
         If Not myImage12 Is Nothing Then
             e.Graphics.DrawImage(myImage12, strMaxX - 4, strMaxY + 186, imageWidth, imageHeight)
         Else
             Dim whiteBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(whiteBrush, strMaxX - 10, strMaxY + 180, maxW, maxH)
+            whiteBrush.Dispose()
         End If
 
         Imgtitle.Dispose()
@@ -587,8 +610,8 @@ Public Class FormB06
 L0:
 
 1000:
-        ' PictureBox3 to 12 switch to AutoSize at the start of their DragDrop. Resetting to Zoom
-        ' here, on every path, fits the picture back into the 94 by 94 cell.
+        ' PictureBox3 to 12 stay in Zoom during their DragDrop. Setting Zoom here, on every path,
+        ' keeps the picture fitted into the 94 by 94 cell.
         PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
         ' The copy was saved as Image01.png. The Windows file system ignores case, so this names
         ' the same file.
@@ -675,7 +698,7 @@ L0:
         On Error GoTo L0
         Dim path() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox4
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(Me.PictureBox4, e.Data.GetData(DataFormats.Bitmap))   ' 画像をコピー
                 CheckPic()  ' 隣接するPictureBoxのイメージの確認
@@ -771,7 +794,7 @@ L0:
         On Error GoTo L0
         Dim path() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox7
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(Me.PictureBox7, e.Data.GetData(DataFormats.Bitmap))   ' 画像をコピー
                 CheckPic()  ' 隣接するPictureBoxのイメージの確認
@@ -868,7 +891,7 @@ L0:
         On Error GoTo L0
         Dim path() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox8
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(Me.PictureBox8, e.Data.GetData(DataFormats.Bitmap))   ' 画像をコピー
                 CheckPic()  ' 隣接するPictureBoxのイメージの確認
@@ -965,7 +988,7 @@ L0:
         On Error GoTo L0
         Dim path() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox9
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(Me.PictureBox9, e.Data.GetData(DataFormats.Bitmap))   ' 画像をコピー
                 CheckPic()  ' 隣接するPictureBoxのイメージの確認
@@ -1062,7 +1085,7 @@ L0:
         On Error GoTo L0
         Dim path() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox10
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(Me.PictureBox10, e.Data.GetData(DataFormats.Bitmap))   ' 画像をコピー
                 CheckPic()  ' 隣接するPictureBoxのイメージの確認
@@ -1159,7 +1182,7 @@ L0:
         On Error GoTo L0
         Dim path() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox11
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(Me.PictureBox11, e.Data.GetData(DataFormats.Bitmap))   ' 画像をコピー
                 CheckPic()  ' 隣接するPictureBoxのイメージの確認
@@ -1256,7 +1279,7 @@ L0:
         On Error GoTo L0
         Dim path() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         With PictureBox12
-            .SizeMode = PictureBoxSizeMode.AutoSize
+            .SizeMode = PictureBoxSizeMode.Zoom
             If intMove = 1 Then
                 SChangeImage(Me.PictureBox12, e.Data.GetData(DataFormats.Bitmap))   ' 画像をコピー
                 CheckPic()  ' 隣接するPictureBoxのイメージの確認
