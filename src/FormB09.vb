@@ -9,7 +9,9 @@ Public Class FormB09
 
     Public Shared Function CreateImage(filename As String) As Image
         Dim fs As New IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
