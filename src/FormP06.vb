@@ -26,7 +26,9 @@ Public Class FormP06
 		' The stream is closed before returning, so the file is not held open. The drop handlers
 		' delete the file right after loading it.
 		Dim fs As New System.IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
-		Dim tmp As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+		Dim src As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+		Dim tmp As System.Drawing.Image = New System.Drawing.Bitmap(src)
+		src.Dispose()
 		fs.Close()
 		Return tmp
 	End Function
@@ -94,9 +96,12 @@ Public Class FormP06
 		Dim fClient As Net.WebClient = Nothing
 		Dim u As New Uri(wvFaleName)
 		fClient = New Net.WebClient()
-		' This returns before the download completes. The drop handlers read the same pic.png
+		' This returns after the download completes. The drop handlers read the same pic.png
 		' path.
-		fClient.DownloadFileAsync(u, strFilePic)
+		Try
+			fClient.DownloadFile(u, strFilePic)
+		Catch ex As Net.WebException
+		End Try
 
 		fClient.Dispose()
 	End Sub
@@ -251,6 +256,7 @@ Public Class FormP06
 		Dim br01 As New SolidBrush(Color.FromArgb(255, 255, 255))
 		' PrintPage units default to hundredths of an inch, so this white ground is 6 × 4 inches.
 		e.Graphics.FillRectangle(br01, 0, 0, 600, 400)
+		br01.Dispose()
 
 		Dim imgTitle As Image
 		' FromFile locks TextTitle.png until the Dispose further down. Start overwrites this file,
@@ -274,6 +280,7 @@ Public Class FormP06
 		' The fills sit at x 50, 217 and 390 in the top row (y 35) and at x 130 and 305 in the
 		' bottom row (y 190). Each is 124 square, before adjusted is added.
 		e.Graphics.FillRectangle(br, adjusted + 50, adjustY + 75, pw, ph)
+		br.Dispose()
 		'------------------------------------------------------
 
 		img01 = PictureBox1.Image
@@ -284,6 +291,7 @@ Public Class FormP06
             ' An empty slot is painted white over its colour fill, so a slot colour only shows on
             ' paper behind a picture.
             e.Graphics.FillRectangle(br11, adjusted + 50, adjustY + 75, pw, ph)
+            br11.Dispose()
         End If
 
 
@@ -297,12 +305,14 @@ Public Class FormP06
 		intB = Mid(strRGB(2), intP(2) + 2, intLT - intP(2) - 1)
 		Dim br2 As New SolidBrush(Color.FromArgb(intR, intG, intB))
 		e.Graphics.FillRectangle(br2, adjusted + 50 + 167, adjustY + 75, pw, ph)
+		br2.Dispose()
 		img02 = PictureBox2.Image
 		If img02 IsNot Nothing Then
             e.Graphics.DrawImage(img02, adjusted + 217 + 5, adjustY + 75 + 5, picWidth, picHeight)
         Else
 			Dim br22 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br22, adjusted + 50 + 167, adjustY + 75, pw, ph)
+            br22.Dispose()
         End If
 
 
@@ -316,6 +326,7 @@ Public Class FormP06
 		intB = Mid(strRGB(3), intP(2) + 2, intLT - intP(2) - 1)
 		Dim br3 As New SolidBrush(Color.FromArgb(intR, intG, intB))
 		e.Graphics.FillRectangle(br3, adjusted + 50 + 340, adjustY + 75, pw, ph)
+		br3.Dispose()
 
 		img03 = PictureBox3.Image
 		If img03 IsNot Nothing Then
@@ -323,6 +334,7 @@ Public Class FormP06
         Else
 			Dim br33 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br33, adjusted + 50 + 340, adjustY + 75, pw, ph)
+            br33.Dispose()
         End If
 
         '-------------------------------------------------------------------------------------
@@ -334,6 +346,7 @@ Public Class FormP06
 		intB = Mid(strRGB(4), intP(2) + 2, intLT - intP(2) - 1)
 		Dim br4 As New SolidBrush(Color.FromArgb(intR, intG, intB))
 		e.Graphics.FillRectangle(br4, adjusted + 50 + 80, adjustY + 210, pw, ph)
+		br4.Dispose()
 
 		img04 = PictureBox4.Image
 		If img04 IsNot Nothing Then
@@ -341,6 +354,7 @@ Public Class FormP06
         Else
 			Dim br44 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br44, adjusted + 50 + 80, adjustY + 210, pw, ph)
+            br44.Dispose()
         End If
 
 
@@ -354,6 +368,7 @@ Public Class FormP06
 		intB = Mid(strRGB(5), intP(2) + 2, intLT - intP(2) - 1)
 		Dim br5 As New SolidBrush(Color.FromArgb(intR, intG, intB))
 		e.Graphics.FillRectangle(br5, adjusted + 50 + 255, adjustY + 210, pw, ph)
+		br5.Dispose()
 
 		img05 = PictureBox5.Image
 		If img05 IsNot Nothing Then
@@ -361,6 +376,7 @@ Public Class FormP06
         Else
 			Dim br55 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(br55, adjusted + 50 + 255, adjustY + 210, pw, ph)
+            br55.Dispose()
         End If
 
 
