@@ -20,7 +20,9 @@ Public Class FormP11
     ''' </summary>
     Public Shared Function CreateImage(ByVal filename As String) As Image
         Dim fs As New System.IO.FileStream(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function 'CreateImage
@@ -62,8 +64,11 @@ Public Class FormP11
         Dim wc As Net.WebClient = Nothing
         Dim dlUri As System.Uri = New Uri(wvFaleName)
         wc = New Net.WebClient()
-        ' DownloadFileAsync returns at once, and pic.png is written in the background.
-        wc.DownloadFileAsync(dlUri, strFilePic)
+        ' DownloadFile returns only once pic.png has been written.
+        Try
+            wc.DownloadFile(dlUri, strFilePic)
+        Catch ex As System.Net.WebException
+        End Try
         wc.Dispose()
     End Sub
     Public Sub Start()
@@ -160,6 +165,7 @@ Public Class FormP11
         '---------------------------------------------------------------------------------------------------------------------------------------------
         Dim myBrush4 = New SolidBrush(Color.FromArgb(255, 255, 255))
         e.Graphics.FillRectangle(myBrush4, 0, 0, 600, 400)
+        myBrush4.Dispose()
         '---------------------------------------------------------------------------------------------------------------------------------------------
         Dim a1(2) As Integer
         ' The parse needs exactly "r,g,b" with no spaces. Example "210,210,210": the commas are at
@@ -174,6 +180,7 @@ Public Class FormP11
         ColorBlue = Mid(strRGB(1), a1(2) + 2, w - a1(2) - 1)
         Dim myBrush1 = New SolidBrush(Color.FromArgb(ColorRed, ColorGreen, ColorBlue))
         e.Graphics.FillRectangle(myBrush1, xL0 + 20, yL0 + 100, 165, 165)
+        myBrush1.Dispose()
         Dim Img1 As Image = PictureBox1.Image
         If Img1 IsNot Nothing Then
             e.Graphics.DrawImage(Img1, xL0 + 25, yL0 + 106, imgWidth, imgHeight)
@@ -182,6 +189,7 @@ Public Class FormP11
             ' not appear in the print.
             Dim myBrush1b = New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush1b, xL0 + 20, yL0 + 100, 165, 165)
+            myBrush1b.Dispose()
         End If
         Dim a2(2) As Integer
         a2(1) = strRGB(2).IndexOf(",")
@@ -193,12 +201,14 @@ Public Class FormP11
         Dim myBrush2 = New SolidBrush(Color.FromArgb(ColorRed, ColorGreen, ColorBlue))
         ' Squares at 20, 199 and 376, each 165 wide, leave gaps of 14 and 12 units.
         e.Graphics.FillRectangle(myBrush2, xL0 + 199, yL0 + 100, 165, 165)
+        myBrush2.Dispose()
         Dim Img2 As Image = PictureBox2.Image
         If Img2 IsNot Nothing Then
             e.Graphics.DrawImage(Img2, xL0 + 204, yL0 + 106, imgWidth, imgHeight)
         Else
             Dim myBrush2b = New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush2b, xL0 + 199, yL0 + 100, 165, 165)
+            myBrush2b.Dispose()
         End If
         Dim a3(2) As Integer
         a3(1) = strRGB(3).IndexOf(",")
@@ -209,12 +219,14 @@ Public Class FormP11
         ColorBlue = Mid(strRGB(3), a3(2) + 2, w3 - a3(2) - 1)
         Dim myBrush3 = New SolidBrush(Color.FromArgb(ColorRed, ColorGreen, ColorBlue))
         e.Graphics.FillRectangle(myBrush3, xL0 + 376, yL0 + 100, 165, 165)
+        myBrush3.Dispose()
         Dim Img3 As Image = PictureBox3.Image
         If Img3 IsNot Nothing Then
             e.Graphics.DrawImage(Img3, xL0 + 381, yL0 + 106, imgWidth, imgHeight)
         Else
             Dim myBrush3b = New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush3b, xL0 + 376, yL0 + 100, 165, 165)
+            myBrush3b.Dispose()
         End If
 
         e.Graphics.DrawString(Form2.credit, Form2.fnt, Brushes.Black, 187.0F + wPDF, 345.0F)
