@@ -25,7 +25,9 @@ Public Class FormP14
           FileMode.Open, _
           FileAccess.Read _
         )
-        Dim img As Image = Image.FromStream(fs)
+        Dim src As Image = Image.FromStream(fs)
+        Dim img As Image = New Bitmap(src)
+        src.Dispose()
         fs.Close()
         Return img
     End Function
@@ -72,8 +74,7 @@ Public Class FormP14
 
     ''' <summary>
     ''' The address is a fixed prefix plus the clipboard text, and the download is saved as pic.png
-    ''' under strPath0. DownloadFileAsync returns at once while the file is written in the
-    ''' background.
+    ''' under strPath0. DownloadFile returns only after the file has been written.
     ''' </summary>
     Sub GetimgFileName()
         intDrag = 1
@@ -84,7 +85,10 @@ Public Class FormP14
         ' here catches it.
         Dim wUri As Uri = New Uri(wvFaleName)
         wFileDLF = New WebClient
-        wFileDLF.DownloadFileAsync(wUri, strFilePic)
+        Try
+            wFileDLF.DownloadFile(wUri, strFilePic)
+        Catch ex As WebException
+        End Try
         wFileDLF.Dispose()
 
     End Sub
@@ -228,6 +232,7 @@ Public Class FormP14
         Dim DqbY As Single = PictureBox11.Height * qbe
         Dim myBrush As New SolidBrush(Color.FromArgb(255, 255, 255))
         e.Graphics.FillRectangle(myBrush, 0, 0, 600, 400)
+        myBrush.Dispose()
 
 
         ' strRGB(n) must hold exactly three decimal numbers separated by single commas. A Nothing
@@ -245,6 +250,7 @@ Public Class FormP14
         ' Byte values, so FromArgb always gets 0 to 255.
         Dim myBrush11 As New SolidBrush(Color.FromArgb(intC1, intC2, intC3))
         e.Graphics.FillRectangle(myBrush11, Xx + 50, Yy + 35, Y_L, Y_T)
+        myBrush11.Dispose()
         Dim oImage1 As Image
         oImage1 = PictureBox1.Image
         ' An empty slot is filled white over its coloured tile, so the chosen colour prints only
@@ -254,6 +260,7 @@ Public Class FormP14
         Else
             Dim myBrush111 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush111, Xx + 50, Yy + 35, Y_L, Y_T)
+            myBrush111.Dispose()
         End If
         intLocationE(1) = strRGB(2).IndexOf(",")  '1939
         intLocationE(2) = strRGB(2).LastIndexOf(",") '3719
@@ -263,6 +270,7 @@ Public Class FormP14
         intC3 = Mid(strRGB(2), intLocationE(2) + 2, intLen - intLocationE(2) - 1) '3719のとき　200
         Dim myBrush1 As New SolidBrush(Color.FromArgb(intC1, intC2, intC3))
         e.Graphics.FillRectangle(myBrush1, Xx + 217, Yy + 35, Y_L, Y_T)
+        myBrush1.Dispose()
         Dim oImage2 As Image
         oImage2 = PictureBox2.Image
         If Not oImage2 Is Nothing Then
@@ -270,6 +278,7 @@ Public Class FormP14
         Else
             Dim myBrush12 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush12, Xx + 217, Yy + 35, Y_L, Y_T)
+            myBrush12.Dispose()
         End If
         intLocationE(1) = strRGB(3).IndexOf(",")  '1939
         intLocationE(2) = strRGB(3).LastIndexOf(",") '3719
@@ -279,6 +288,7 @@ Public Class FormP14
         intC3 = Mid(strRGB(3), intLocationE(2) + 2, intLen - intLocationE(2) - 1) '3719のとき　200
         Dim myBrush2 As New SolidBrush(Color.FromArgb(intC1, intC2, intC3))
         e.Graphics.FillRectangle(myBrush2, Xx + 390, Yy + 35, Y_L, Y_T)
+        myBrush2.Dispose()
         Dim oImage3 As Image
         oImage3 = PictureBox3.Image
         If Not oImage3 Is Nothing Then
@@ -286,6 +296,7 @@ Public Class FormP14
         Else
             Dim myBrush13 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush13, Xx + 390, Yy + 35, Y_L, Y_T)
+            myBrush13.Dispose()
         End If
         intLocationE(1) = strRGB(4).IndexOf(",")  '1939
         intLocationE(2) = strRGB(4).LastIndexOf(",") '3719
@@ -295,6 +306,7 @@ Public Class FormP14
         intC3 = Mid(strRGB(4), intLocationE(2) + 2, intLen - intLocationE(2) - 1) '3719のとき　200
         Dim myBrush3 As New SolidBrush(Color.FromArgb(intC1, intC2, intC3))
         e.Graphics.FillRectangle(myBrush3, Xx + 50, Yy + 190, Y_L, Y_T)
+        myBrush3.Dispose()
         Dim oImage4 As Image
         oImage4 = PictureBox4.Image
         If Not oImage4 Is Nothing Then
@@ -302,6 +314,7 @@ Public Class FormP14
         Else
             Dim myBrush113 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush113, Xx + 50, Yy + 190, Y_L, Y_T)
+            myBrush113.Dispose()
         End If
         intLocationE(1) = strRGB(5).IndexOf(",")  '1939
         intLocationE(2) = strRGB(5).LastIndexOf(",") '3719
@@ -311,6 +324,7 @@ Public Class FormP14
         intC3 = Mid(strRGB(5), intLocationE(2) + 2, intLen - intLocationE(2) - 1) '3719のとき　200
         Dim myBrush4 As New SolidBrush(Color.FromArgb(intC1, intC2, intC3))
         e.Graphics.FillRectangle(myBrush4, Xx + 217, Yy + 190, Y_L, Y_T)
+        myBrush4.Dispose()
         Dim oImage5 As Image
         oImage5 = PictureBox5.Image
         If Not oImage5 Is Nothing Then
@@ -318,6 +332,7 @@ Public Class FormP14
         Else
             Dim myBrush114 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush114, Xx + 217, Yy + 190, Y_L, Y_T)
+            myBrush114.Dispose()
         End If
         intLocationE(1) = strRGB(6).IndexOf(",")  '1939
         intLocationE(2) = strRGB(6).LastIndexOf(",") '3719
@@ -327,6 +342,7 @@ Public Class FormP14
         intC3 = Mid(strRGB(6), intLocationE(2) + 2, intLen - intLocationE(2) - 1) '3719のとき　200
         Dim myBrush5 As New SolidBrush(Color.FromArgb(intC1, intC2, intC3))
         e.Graphics.FillRectangle(myBrush5, Xx + 390, Yy + 190, Y_L, Y_T)
+        myBrush5.Dispose()
         Dim oImage6 As Image
         oImage6 = PictureBox6.Image
         If Not oImage6 Is Nothing Then
@@ -334,6 +350,7 @@ Public Class FormP14
         Else
             Dim myBrush115 As New SolidBrush(Color.FromArgb(255, 255, 255))
             e.Graphics.FillRectangle(myBrush115, Xx + 390, Yy + 190, Y_L, Y_T)
+            myBrush115.Dispose()
         End If
 
 
