@@ -106,7 +106,7 @@ Public Class FormBc01
             ' SelectionFont is Nothing when the selection mixes fonts.
             FontDialog1.Font = RichTextBox1.SelectionFont
             ' With ShowColor off the dialog cannot change the colour, so confirming writes back
-            ' the colour read here.
+            ' the colour read here. A selection of several colours reads as empty and keeps them.
             FontDialog1.Color = RichTextBox1.SelectionColor
 
             '選択文字列が選択されているとき 
@@ -118,7 +118,7 @@ Public Class FormBc01
                 ' This applies one font to the whole selection and replaces any mix of fonts in
                 ' it.
                 RichTextBox1.SelectionFont = FontDialog1.Font
-                RichTextBox1.SelectionColor = FontDialog1.Color
+                If Not RichTextBox1.SelectionColor.IsEmpty Then RichTextBox1.SelectionColor = FontDialog1.Color
             End If
         End If
 
