@@ -248,7 +248,7 @@ Public Class FormBc02
         Dim dr As DialogResult = FontDialog1.ShowDialog() 'ダイアログボックスを表示する
         If dr = DialogResult.OK Then 'OKボタンを押されたとき
             RichTextBox1.SelectionFont = FontDialog1.Font 'フォントを変える
-            RichTextBox1.SelectionColor = FontDialog1.Color 'フォントの色を変える
+            If Not RichTextBox1.SelectionColor.IsEmpty Then RichTextBox1.SelectionColor = FontDialog1.Color 'フォントの色を変える
         End If
     End Sub
 
