@@ -321,7 +321,7 @@ Public Class FormBc03
                 ' SelectionFont is Nothing when the selection mixes fonts, so the dialog then
                 ' opens without that selection's font.
                 RichTextBox1.SelectionFont = FontDialog1.Font
-                RichTextBox1.SelectionColor = FontDialog1.Color
+                If Not RichTextBox1.SelectionColor.IsEmpty Then RichTextBox1.SelectionColor = FontDialog1.Color
             End If
         End If
 
@@ -343,7 +343,7 @@ Public Class FormBc03
             Dim result As DialogResult = FontDialog1.ShowDialog()
             If result = DialogResult.OK Then
                 RichTextBox2.SelectionFont = FontDialog1.Font
-                RichTextBox2.SelectionColor = FontDialog1.Color
+                If Not RichTextBox2.SelectionColor.IsEmpty Then RichTextBox2.SelectionColor = FontDialog1.Color
             End If
 
         End If
@@ -364,7 +364,7 @@ Public Class FormBc03
             Dim result3 As DialogResult = FontDialog1.ShowDialog()
             If result3 = DialogResult.OK Then
                 RichTextBox3.SelectionFont = FontDialog1.Font
-                RichTextBox3.SelectionColor = FontDialog1.Color
+                If Not RichTextBox3.SelectionColor.IsEmpty Then RichTextBox3.SelectionColor = FontDialog1.Color
             End If
         End If
 
@@ -384,7 +384,7 @@ Public Class FormBc03
             Dim result4 As DialogResult = FontDialog1.ShowDialog()
             If result4 = DialogResult.OK Then
                 RichTextBox4.SelectionFont = FontDialog1.Font
-                RichTextBox4.SelectionColor = FontDialog1.Color
+                If Not RichTextBox4.SelectionColor.IsEmpty Then RichTextBox4.SelectionColor = FontDialog1.Color
             End If
         End If
 
