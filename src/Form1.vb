@@ -1175,8 +1175,7 @@ L0:
     ''' both are 0, so cells print unframed at the plain origin.
     ''' </summary>
     Private Sub Print_Button_Click(sender As Object, e As EventArgs) Handles Print_Button.Click
-        Dim docToPrint As New PrintDocument()
-        docToPrint = PrintDocument1
+        Dim docToPrint As PrintDocument = PrintDocument1
 
         Dim printDialog1 As New PrintDialog()
         printDialog1.Document = docToPrint
@@ -1853,8 +1852,7 @@ L0:
             End If
         End Using
 
-        Dim docToPrint As New PrintDocument()
-        docToPrint = PrintDocument1
+        Dim docToPrint As PrintDocument = PrintDocument1
         PrintPreviewDialog1.Document = PrintDocument1
         Dim strPrint As String = "Microsoft Print to PDF"
         Dim bIsInstalled As Boolean

@@ -46,11 +46,9 @@ Partial Public Class Form2
             Case "B01"
                 ' Each case has the same shape: find the PDF printer, point the form's document at
                 ' the chosen file, print, then clear the printer name.
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                ' The new PrintDocument is replaced at once. doc then refers to FormB01's own
-                ' PrintDocument1, so every setting below stays on that form's document after this
-                ' sub ends.
-                doc = FormB01.PrintDocument1
+                ' doc refers to FormB01's own PrintDocument1, so every setting below stays on that
+                ' form's document after this sub ends.
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB01.PrintDocument1
                 Dim installed As Boolean = False
 
                 ' The form's preview dialog is given the same document object, so it sees the
@@ -102,8 +100,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB02's document.
             Case "B02"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB02.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB02.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB02.PrintPreviewDialog1.Document = FormB02.PrintDocument1
@@ -138,8 +135,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB03's document.
             Case "B03"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB03.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB03.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB03.PrintPreviewDialog1.Document = FormB03.PrintDocument1
@@ -170,8 +166,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB04's document.
             Case "B04"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB04.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB04.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB04.PrintPreviewDialog1.Document = FormB04.PrintDocument1
@@ -202,8 +197,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB05's document.
             Case "B05"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB05.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB05.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB05.PrintPreviewDialog1.Document = FormB05.PrintDocument1
@@ -234,8 +228,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB06's document.
             Case "B06"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB06.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB06.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB06.PrintPreviewDialog1.Document = FormB06.PrintDocument1
@@ -266,8 +259,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB07's document.
             Case "B07"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB07.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB07.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB07.PrintPreviewDialog1.Document = FormB07.PrintDocument1
@@ -298,8 +290,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB08's document.
             Case "B08"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB08.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB08.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB08.PrintPreviewDialog1.Document = FormB08.PrintDocument1
@@ -330,8 +321,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB09's document.
             Case "B09"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB09.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB09.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB09.PrintPreviewDialog1.Document = FormB09.PrintDocument1
@@ -362,8 +352,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as B01, using FormB10's document.
             Case "B10"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB10.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB10.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB10.PrintPreviewDialog1.Document = FormB10.PrintDocument1
@@ -395,8 +384,7 @@ Partial Public Class Form2
             ' These are the same steps as B01, using FormB11's document. This is the last board
             ' case; the P cases below add a postcard page.
             Case "B11"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormB11.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormB11.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormB11.PrintPreviewDialog1.Document = FormB11.PrintDocument1
@@ -428,10 +416,9 @@ Partial Public Class Form2
             ' The postcard cases follow the B01 steps and also set the paper size and orientation
             ' before printing.
             Case "P01"
-                Dim doc As New System.Drawing.Printing.PrintDocument
                 ' doc refers to FormP01.PrintDocument1 itself, so the postcard page set below
                 ' stays on that form's document.
-                doc = FormP01.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP01.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP01.PrintPreviewDialog1.Document = FormP01.PrintDocument1
@@ -477,8 +464,7 @@ Partial Public Class Form2
             ' These are the same steps as P01, using FormP02's document and the same 4 by 6 inch
             ' landscape page.
             Case "P02"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP02.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP02.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP02.PrintPreviewDialog1.Document = FormP02.PrintDocument1
@@ -512,8 +498,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP03's document.
             Case "P03"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP03.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP03.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP03.PrintPreviewDialog1.Document = FormP03.PrintDocument1
@@ -547,8 +532,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP04's document.
             Case "P04"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP04.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP04.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP04.PrintPreviewDialog1.Document = FormP04.PrintDocument1
@@ -582,8 +566,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP05's document.
             Case "P05"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP05.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP05.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP05.PrintPreviewDialog1.Document = FormP05.PrintDocument1
@@ -617,8 +600,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP06's document.
             Case "P06"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP06.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP06.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP06.PrintPreviewDialog1.Document = FormP06.PrintDocument1
@@ -652,8 +634,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP07's document.
             Case "P07"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP07.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP07.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP07.PrintPreviewDialog1.Document = FormP07.PrintDocument1
@@ -687,8 +668,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP08's document.
             Case "P08"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP08.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP08.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP08.PrintPreviewDialog1.Document = FormP08.PrintDocument1
@@ -722,8 +702,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP09's document.
             Case "P09"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP09.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP09.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP09.PrintPreviewDialog1.Document = FormP09.PrintDocument1
@@ -757,8 +736,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP10's document.
             Case "P10"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP10.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP10.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP10.PrintPreviewDialog1.Document = FormP10.PrintDocument1
@@ -792,8 +770,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP11's document.
             Case "P11"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP11.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP11.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP11.PrintPreviewDialog1.Document = FormP11.PrintDocument1
@@ -828,8 +805,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP12's document.
             Case "P12"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP12.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP12.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP12.PrintPreviewDialog1.Document = FormP12.PrintDocument1
@@ -863,8 +839,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP13's document.
             Case "P13"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP13.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP13.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP13.PrintPreviewDialog1.Document = FormP13.PrintDocument1
@@ -898,8 +873,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP14's document.
             Case "P14"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP14.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP14.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP14.PrintPreviewDialog1.Document = FormP14.PrintDocument1
@@ -933,8 +907,7 @@ Partial Public Class Form2
                 doc.PrinterSettings.PrinterName = ""
             ' These are the same steps as P01, using FormP15's document.
             Case "P15"
-                Dim doc As New System.Drawing.Printing.PrintDocument
-                doc = FormP15.PrintDocument1
+                Dim doc As System.Drawing.Printing.PrintDocument = FormP15.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP15.PrintPreviewDialog1.Document = FormP15.PrintDocument1
@@ -969,10 +942,9 @@ Partial Public Class Form2
             ' These are the same steps as P01, using FormP16's document. The variable is named
             ' doc1 here but plays the same part as doc in the other cases.
             Case "P16"
-                Dim doc1 As New System.Drawing.Printing.PrintDocument
                 ' doc1 refers to FormP16.PrintDocument1 itself, so every setting below stays on
                 ' that form's document.
-                doc1 = FormP16.PrintDocument1
+                Dim doc1 As System.Drawing.Printing.PrintDocument = FormP16.PrintDocument1
                 Dim installed As Boolean = False
 
                 FormP16.PrintPreviewDialog1.Document = FormP16.PrintDocument1
