@@ -135,15 +135,15 @@ Public Class FormBc02
 
     ''' <summary>
     ''' Draws control c at its current size into a PNG at file. Empty input is handled first. A B09
-    ''' text of only "〒" writes an empty PNG, so no address shows or prints. Empty text clears the
+    ''' address of only "〒" writes an empty PNG, so no address shows or prints. Empty text clears the
     ''' matching preview but still writes a blank PNG.
     ''' </summary>
     Public Sub SaveControlImage(ByVal c As Control, ByVal file As String)
 
-        ' A lone "〒" on B09 counts as no entry. The address preview PictureBox3 is cleared,
-        ' strB09txt2 is set to "new", and the PNG at file is replaced by an empty one of the same
-        ' size, which the OK button shows and PrintPage prints.
-        If (RichTextBox1.Text = "〒") And (Form3.PaperType.Text = "B09") Then
+        ' A lone "〒" in B09's address slot counts as no entry. The address preview PictureBox3 is
+        ' cleared, strB09txt2 is set to "new", and the PNG at file is replaced by an empty one of the
+        ' same size, which the OK button shows and PrintPage prints.
+        If (RichTextBox1.Text = "〒") And (Form3.PaperType.Text = "B09") And (FormB09.intB09kubun = 2) Then
             FormB09.PictureBox3.BackgroundImage = Nothing
             FormB09.strB09txt2 = "new"
             Using bmp As New Bitmap(c.Size.Width, c.Size.Height)

@@ -141,6 +141,11 @@ Public Class BoardTests
             WriteTitle("〒231 みなと")
             Assert.IsNotNull(box.BackgroundImage, box.Name)
         Next
+        ' A lone postal mark as the event name is text, and leaves the address as it was.
+        Click(board.PictureBox2)
+        WriteTitle("〒")
+        Dim kept As Bitmap = board.PictureBox3.BackgroundImage
+        Assert.Greater(Ink(kept, New Rectangle(0, 0, kept.Width, kept.Height)), 10, "address kept")
         Click(board.PictureBox3)
         WriteTitle("〒")
         Dim address As Bitmap = board.PictureBox3.BackgroundImage
