@@ -559,6 +559,8 @@ L0:
 
     Private Sub PictureBox0_Click(sender As Object, e As EventArgs) Handles PictureBox0.Click
         ' Opens the form whose RichTextBox supplies the title text.
+        FormBc02.RichTextBox1.Width = 804
+        FormBc02.RichTextBox1.Height = 103
         FormBc02.Show()
     End Sub
 

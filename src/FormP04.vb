@@ -475,6 +475,8 @@ L0:
         Call ImageDelete()
     End Sub
     Private Sub PictureBox0_Click(sender As Object, e As EventArgs) Handles PictureBox0.Click
+        FormBc02.RichTextBox1.Width = 804
+        FormBc02.RichTextBox1.Height = 138
         FormBc02.Show()
     End Sub
     Private Sub PictureBox3_DragDrop(sender As Object, e As DragEventArgs) Handles PictureBox3.DragDrop

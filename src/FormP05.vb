@@ -504,6 +504,8 @@ L0:
 
     Private Sub PictureBox0_Click(sender As Object, e As EventArgs) Handles PictureBox0.Click
         ' FormBc02 holds RichTextBox1, which Start renders into the title image.
+        FormBc02.RichTextBox1.Width = 804
+        FormBc02.RichTextBox1.Height = 92
         FormBc02.Show()
 
     End Sub

@@ -756,6 +756,8 @@ L0:
 	End Sub 'PictureBox12_Click
 
 	Private Sub PictureBox0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox0.Click
+		FormBc02.RichTextBox1.Width = (268 * 3)
+		FormBc02.RichTextBox1.Height = 92
 		FormBc02.Show()
 	End Sub
 

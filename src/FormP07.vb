@@ -634,6 +634,8 @@ Public Class FormP07
 
 
     Private Sub PictureBox0_Click(sender As Object, e As EventArgs) Handles PictureBox0.Click
+        FormBc02.RichTextBox1.Width = 804
+        FormBc02.RichTextBox1.Height = 92
         FormBc02.Show()
     End Sub
 

@@ -159,6 +159,8 @@ Public Class FormP08
     End Sub
 
     Private Sub PictureBox0_Click(sender As Object, e As EventArgs) Handles PictureBox0.Click
+        FormBc02.RichTextBox1.Width = 804
+        FormBc02.RichTextBox1.Height = 138
         FormBc02.Show()
     End Sub
 

@@ -116,6 +116,9 @@ Public Class BoardTests
         Dim board = OpenBoard(code)
         Dim page As New Rectangle(0, 0, 850, 1170)
         Dim before As Integer = Ink(PrintedPage(board), page)
+        ' The editor is closed unsaved once, then opened again for the title.
+        Click(Slot(board, 0))
+        TitleText()
         Click(Slot(board, 0))
         WriteTitle("えんそく")
         Assert.IsNotNull(Slot(board, 0).BackgroundImage)
@@ -127,6 +130,12 @@ Public Class BoardTests
         Dim folder As String = "C:\weldatec-mimenix\cbpic\" & code & "\"
         Assert.AreEqual(File.ReadAllBytes(Disk(folder & "TextTitle.png")), File.ReadAllBytes(Disk(folder & "title\TextTitle.png")))
         Assert.AreEqual(File.ReadAllBytes(Disk(folder & "TextTitle.rtf")), File.ReadAllBytes(Disk(folder & "title\TextTitle.rtf")))
+        ' The P layouts give the editor their own title size, which Start's blank title has too.
+        If code.StartsWith("P") Then
+            Using written = Image.FromFile(Disk(folder & "TextTitle.png")), started = Image.FromFile(Disk(folder & "TextTitle0.png"))
+                Assert.AreEqual(started.Size, written.Size)
+            End Using
+        End If
     End Sub
 
     ' Job 15, B09: five text fields, each edited in FormBc02 and shown in its own box; the
